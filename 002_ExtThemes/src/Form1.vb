@@ -3,6 +3,9 @@ Imports System.IO
 
 Public Class Form1
 
+    ' Set by Main from the first argument and read in Form1_Load.
+    Public Shared ExtractManual, Extractdatabase, Extractdemo, Extractsteam, Extractxbmc As Boolean
+
     ''' <summary>
     ''' Only the first argument is read, compared case-insensitively. An unknown argument, or none
     ''' at all, leaves every flag unset, so Form1_Load falls through to the themes extraction.
@@ -87,9 +90,9 @@ Public Class Form1
                 End Try
                 Me.Close() : Exit Sub
             End If
-            If Not Directory.Exists(Application.StartupPath & "\DEMO") Then Directory.CreateDirectory(Application.StartupPath & "\DEMO")
-            Directory.SetCurrentDirectory(Application.StartupPath & "\DEMO")
-            Extract7ZIP(ProgFiles & "\demo.7z", Application.StartupPath & "\DEMO")
+            If Not Directory.Exists(Application.StartupPath & "\demo") Then Directory.CreateDirectory(Application.StartupPath & "\demo")
+            Directory.SetCurrentDirectory(Application.StartupPath & "\demo")
+            Extract7ZIP(ProgFiles & "\demo.7z", Application.StartupPath & "\demo")
             If Not File.Exists(Application.StartupPath & "\demo\gamelist.txt") Then
                 Try
                     File.Delete(ProgFiles & "\demo.7z")
@@ -259,6 +262,21 @@ Public Class Form1
         ' The exit code is not read.
         processStartInfo.WaitForExit()
     End Sub
+
+    ''' <summary>
+    ''' Lists the files matching filePattern and the folders matching folderPattern below folder,
+    ''' each folder before what it holds; recurse also descends into the subfolders.
+    ''' </summary>
+    Function GetAllFileSystemInfos(ByVal folder As String, ByVal filePattern As String, ByVal folderPattern As String, ByVal recurse As Boolean) As List(Of FileSystemInfo)
+        Dim list As New List(Of FileSystemInfo)
+        Dim dir As New DirectoryInfo(folder)
+        list.AddRange(dir.GetFiles(filePattern))
+        For Each d As DirectoryInfo In dir.GetDirectories(folderPattern)
+            list.Add(d)
+            If recurse Then list.AddRange(GetAllFileSystemInfos(d.FullName, filePattern, folderPattern, True))
+        Next
+        Return list
+    End Function
 
     ''' <summary>
     ''' Case-insensitive replace. Each pass takes the casing of the first match and replaces every
