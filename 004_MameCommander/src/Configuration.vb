@@ -65,7 +65,7 @@ Public Class Configuration
         Me.Text = "MAME Commander 2  (2.1.4)"
 
         'SET PLUGIN PATH //
-        Plugin_Path = Path.Combine(GameEx.Paths.Plugin_Path, "MAME Commander 2")
+        Plugin_Path = Path.Combine(MameCommander.GameEx.Paths.Plugin_Path, "MAME Commander 2")
         If Not Directory.Exists(Plugin_Path) Then Directory.CreateDirectory(Plugin_Path)
 
         'SET RESOURCES PATH //
@@ -192,9 +192,9 @@ Public Class Configuration
         Picture_Icon.Image = My.Resources.loading
 
         ' CHECK FOR GAMELIST //
-        If File.Exists(Path.Combine(GameEx.Paths.Data_Path, "gamelist.txt")) Then
+        If File.Exists(Path.Combine(MameCommander.GameEx.Paths.Data_Path, "gamelist.txt")) Then
             ' Available_Games is only built when gamelist.txt exists; otherwise it stays Nothing.
-            Dim tool As New GameEx.DataTables
+            Dim tool As New MameCommander.GameEx.DataTables
 
             ' POPULATE AVAILABLE GAME LIST //
             log.Log_Data("Building available game list...")
@@ -279,8 +279,8 @@ Public Class Configuration
 
         'LOAD GAMEEX INI //
         log.Log_Data("Loading GameEx ini...")
-        If Logger.Setup.Debug_Mode Then log.Log_Data(GameEx.INIs.GameEx, "GAMEEX INI READ")
-        gx.Load(GameEx.INIs.GameEx, False)
+        If Logger.Setup.Debug_Mode Then log.Log_Data(MameCommander.GameEx.INIs.GameEx, "GAMEEX INI READ")
+        gx.Load(MameCommander.GameEx.INIs.GameEx, False)
 
         ' READ GLOBAL SWITCHES //
         log.Log_Data("Getting global switches...")
@@ -317,35 +317,35 @@ Public Class Configuration
         If xml.Read_Setting_Str("catver") Is Nothing = False Then
             ' Unlike the mameexe check, "Is Nothing" is a reference test, so a stored empty string
             ' counts as set here and the ini is not consulted.
-            Catver_Path = GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("catver"))
+            Catver_Path = MameCommander.GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("catver"))
         Else
             Dim c As String = gx.GetKeyValue("General", "CatverLocation")
             ' Nothing also compares equal to String.Empty in VB, so a missing ini key leaves
             ' Catver_Path as Nothing and writes no setting.
             If c <> String.Empty Then
-                Catver_Path = GameEx.Paths.Fix_Data_Path(c)
+                Catver_Path = MameCommander.GameEx.Paths.Fix_Data_Path(c)
                 xml.Write_Setting("catver", Catver_Path)
             End If
         End If
 
         ' NPLAYERS.INI //
         If xml.Read_Setting_Str("nplayers") Is Nothing = False Then
-            NPlayers_Path = GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("nplayers"))
+            NPlayers_Path = MameCommander.GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("nplayers"))
         Else
             Dim d As String = gx.GetKeyValue("General", "NPlayersLocation")
             If d <> String.Empty Then
-                NPlayers_Path = GameEx.Paths.Fix_Data_Path(d)
+                NPlayers_Path = MameCommander.GameEx.Paths.Fix_Data_Path(d)
                 xml.Write_Setting("nplayers", NPlayers_Path)
             End If
         End If
 
         ' HISTORY.DAT //
         If xml.Read_Setting_Str("history") Is Nothing = False Then
-            History_Path = GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("history"))
+            History_Path = MameCommander.GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("history"))
         Else
             Dim e As String = gx.GetKeyValue("General", "HistoryLocation")
             If e <> String.Empty Then
-                History_Path = GameEx.Paths.Fix_Data_Path(e)
+                History_Path = MameCommander.GameEx.Paths.Fix_Data_Path(e)
                 xml.Write_Setting("history", History_Path)
             End If
         End If
@@ -353,7 +353,7 @@ Public Class Configuration
         ' ALEXMAMEINFO.DAT //
         If xml.Read_Setting_Str("mameinfo") Is Nothing = False Then
             ' mameinfo comes only from the plugin settings; there is no GameEx ini fallback.
-            MameInfo_Path = GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("mameinfo"))
+            MameInfo_Path = MameCommander.GameEx.Paths.Fix_Data_Path(xml.Read_Setting_Str("mameinfo"))
         Else
             MameInfo_Path = Nothing
         End If
@@ -493,7 +493,7 @@ Public Class Configuration
         End If
         If Logger.Setup.Debug_Mode Then log.Log_Data("Searching for " & Text_Search.Text.ToLower, "SEARCH")
 
-        Dim tool As New GameEx.DataTables
+        Dim tool As New MameCommander.GameEx.DataTables
         ' The combo list and all index lookups use this sorted view, ordered by gamename.
         Search_Table_Sorted = tool.Sort_Table(Search_Table_DT, "gamename", True)
 
@@ -1255,9 +1255,9 @@ Public Class Configuration
 
         ' The ini is loaded again right before the write instead of reusing the copy read at form
         ' load. Only ExcludedMameRoms is set on it.
-        gx.Load(GameEx.INIs.GameEx, False)
+        gx.Load(MameCommander.GameEx.INIs.GameEx, False)
         gx.SetKeyValue("General", "ExcludedMameRoms", filter)
-        gx.Save(GameEx.INIs.GameEx)
+        gx.Save(MameCommander.GameEx.INIs.GameEx)
         gx.RemoveAllSections()
     End Sub
 
@@ -1279,9 +1279,9 @@ Public Class Configuration
             filter &= Do_Not_Filter_List(i).ToString & ";"
         Next
 
-        gx.Load(GameEx.INIs.GameEx, False)
+        gx.Load(MameCommander.GameEx.INIs.GameEx, False)
         gx.SetKeyValue("General", "DoNotFilterRoms", filter)
-        gx.Save(GameEx.INIs.GameEx)
+        gx.Save(MameCommander.GameEx.INIs.GameEx)
         gx.RemoveAllSections()
     End Sub
 
@@ -1345,7 +1345,7 @@ Public Class Configuration
             File_Open.InitialDirectory = "C:\"
         End If
 
-        If File_Open.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Text_Emu_Using.Text = File_Open.FileName
             ' The chosen path is written as soon as the dialog returns OK, without waiting for the
             ' text box to lose focus.

@@ -17,7 +17,7 @@ Public Class MAMESetup
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        DialogResult = Windows.Forms.DialogResult.No
+        DialogResult = System.Windows.Forms.DialogResult.No
     End Sub
     Private Sub MAMESetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -80,7 +80,7 @@ Public Class MAMESetup
         End With
 
         'execute
-        If File_Open.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             ' Configuration is updated first so the next browse opens in this folder, then the
             ' setting is written so it survives a restart, and the GameEx update is offered last
@@ -116,7 +116,7 @@ Public Class MAMESetup
         End With
 
         'execute
-        If File_Open.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             Configuration.Catver_Path = File_Open.FileName
             Text_CatVer.Text = File_Open.FileName
@@ -149,7 +149,7 @@ Public Class MAMESetup
         End With
 
         'execute
-        If File_Open.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             Configuration.NPlayers_Path = File_Open.FileName
             Text_NPlayers.Text = File_Open.FileName
@@ -182,7 +182,7 @@ Public Class MAMESetup
         End With
 
         'execute
-        If File_Open.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             Configuration.History_Path = File_Open.FileName
             Text_History.Text = File_Open.FileName
@@ -211,7 +211,7 @@ Public Class MAMESetup
 
             'load ini
             Dim GameEx_INI As New INI_File
-            GameEx_INI.Load(GameEx.INIs.GameEx, False)
+            GameEx_INI.Load(MameCommander.GameEx.INIs.GameEx, False)
 
             'seperate file name from path
             Dim Path_Name As String
@@ -245,10 +245,10 @@ Public Class MAMESetup
             End Select
 
             ' Saved only after the Select so a single write holds the changed key.
-            GameEx_INI.Save(GameEx.INIs.GameEx)
+            GameEx_INI.Save(MameCommander.GameEx.INIs.GameEx)
 
             ' This stays Yes for the rest of the dialog, even if a later prompt is answered No.
-            DialogResult = Windows.Forms.DialogResult.Yes
+            DialogResult = System.Windows.Forms.DialogResult.Yes
 
         End If
 
@@ -271,7 +271,7 @@ Public Class MAMESetup
         End With
 
         'execute
-        If File_Open.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If File_Open.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             ' The MameInfo path is stored here, but no prompt follows, so the GameEx ini is never
             ' offered an update for it.

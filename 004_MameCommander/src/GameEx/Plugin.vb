@@ -237,7 +237,7 @@ Public Class Plugin
     '2 GameEx looks for the path to it's plugin folder and add your plugin folder
     Private Sub Initialize_Plugin(ByVal Info As GameExInfo)
 
-        Dim Paths_Plugin As String = IO.Path.Combine(MameCommander.GameEx.Paths.Plugin_Path, "Mame Commander 2")
+        Dim Paths_Plugin As String = IO.Path.Combine(MameCommander.GameEx.Paths.Plugin_Path, "MAME Commander 2")
 
         MameCommander.Logger.Setup.Log_File = IO.Path.Combine(Paths_Plugin, "MameCommander.log")
 
@@ -678,7 +678,7 @@ Public Sub Event_App_Exit()
                     ' not its full path. The incoming command line is discarded at this point.
                     Dim MameExe As String = IO.Path.GetFileName(Mame_Path)
 
-                    Command_Line = MameExe & """" & " " & ROMName & " " & Global_Switches
+                    Command_Line = """" & MameExe & """" & " " & ROMName & " " & Global_Switches
 
                     If MameCommander.Logger.Setup.Debug_Mode Then log.Log_Data("NEW GLOBAL CMD (" & ROMName & "): " & Command_Line, "GameEx CL")
 
