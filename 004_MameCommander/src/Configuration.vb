@@ -86,7 +86,7 @@ Public Class Configuration
         End If
 
         'LOAD XML //
-        xml.Load(Path.Combine(Plugin_Path, "settings.xml"))
+        xml.Load(Path.Combine(Plugin_Path, "Settings.xml"))
 
         'SET PLUGIN VERSION //
         xml.Write_Plugin_Version("2.1.4")
