@@ -423,7 +423,7 @@ Public Class Attract_Info
         ' For any emulator number other than 0, the marquee shrinks to the title picture's
         ' 271x200. On the 800-wide form it sits at X=454 and the title moves to X=75, giving two
         ' equal pictures.
-        If GameEx.Game.Info.Emulator_Number <> 0 Then
+        If CydaLor.GameEx.Game.Info.Emulator_Number <> 0 Then
             Picture_Marquee.Size = New Size(271, 200)
             Picture_Marquee.Location = New Point(Me.Bounds.Width - 346, 103)
             Picture_Title.Location = New Point(75, 103)
@@ -440,8 +440,8 @@ Public Class Attract_Info
         End If
 
         Displayed_Game = New Searcher
-        Title_Path = Displayed_Game.Image_Search(GameEx.Game.Info.Title_Path, GameEx.Game.Info.ROM_Name)
-        Snap_Path = Displayed_Game.Image_Search(GameEx.Game.Info.Snap_Path, GameEx.Game.Info.ROM_Name)
+        Title_Path = Displayed_Game.Image_Search(CydaLor.GameEx.Game.Info.Title_Path, CydaLor.GameEx.Game.Info.ROM_Name)
+        Snap_Path = Displayed_Game.Image_Search(CydaLor.GameEx.Game.Info.Snap_Path, CydaLor.GameEx.Game.Info.ROM_Name)
 
         ' Title_Path can be Nothing or empty when Image_Search finds nothing. In either case the
         ' theme's placeholder image is shown.
@@ -464,45 +464,45 @@ Public Class Attract_Info
         Dim Times = New Times
 
         'Game Name
-        If GameEx.Game.Info.Game_Name <> Nothing Then
-            Label_Game_Name.Text = GameEx.Game.Info.Game_Name
-        ElseIf (GameEx.Game.Info.ROM_Name <> Nothing) Then
-            Label_Game_Name.Text = GameEx.Game.Info.ROM_Name
+        If CydaLor.GameEx.Game.Info.Game_Name <> Nothing Then
+            Label_Game_Name.Text = CydaLor.GameEx.Game.Info.Game_Name
+        ElseIf (CydaLor.GameEx.Game.Info.ROM_Name <> Nothing) Then
+            Label_Game_Name.Text = CydaLor.GameEx.Game.Info.ROM_Name
         Else
             Label_Game_Name.Text = "Game Name Unavailable!"
         End If
 
         '--- SYSTEM ---
-        If GameEx.Game.Info.Emulator_Name <> Nothing Then
+        If CydaLor.GameEx.Game.Info.Emulator_Name <> Nothing Then
             Label_System_Title.Text = Custom_Labels.Game.System & ":"
-            Label_System_Desc.Text = GameEx.Game.Info.Emulator_Name
+            Label_System_Desc.Text = CydaLor.GameEx.Game.Info.Emulator_Name
         Else
             Label_System_Title.Text = ""
             Label_System_Desc.Text = ""
         End If
 
         '--- DEVELOPER ---
-        If GameEx.Game.Info.Developer <> Nothing Then
+        If CydaLor.GameEx.Game.Info.Developer <> Nothing Then
             Label_Developer_Title.Text = Custom_Labels.Game.Developer & ":"
-            Label_Developer_Desc.Text = GameEx.Game.Info.Developer
+            Label_Developer_Desc.Text = CydaLor.GameEx.Game.Info.Developer
         Else
             Label_Developer_Title.Text = ""
             Label_Developer_Desc.Text = ""
         End If
 
         '--- CATEGORY ---
-        If GameEx.Game.Info.Category <> Nothing Then
+        If CydaLor.GameEx.Game.Info.Category <> Nothing Then
             Label_Category_Title.Text = Custom_Labels.Game.Category & ":"
-            Label_Category_Desc.Text = GameEx.Game.Info.Category
+            Label_Category_Desc.Text = CydaLor.GameEx.Game.Info.Category
         Else
             Label_Category_Title.Text = ""
             Label_Category_Desc.Text = ""
         End If
 
         '--- RELEASE YEAR ---
-        If GameEx.Game.Info.Year <> Nothing Then
+        If CydaLor.GameEx.Game.Info.Year <> Nothing Then
             Label_Release_Year_Title.Text = "RELEASED:"
-            Label_Release_Year_Desc.Text = GameEx.Game.Info.Year
+            Label_Release_Year_Desc.Text = CydaLor.GameEx.Game.Info.Year
         Else
             Label_Release_Year_Title.Text = ""
             Label_Release_Year_Desc.Text = ""
@@ -511,7 +511,7 @@ Public Class Attract_Info
         Dim XML = New CydaLor.XML
 
         '---LAST PLAYED---
-        Text = XML.Read_Last_Played(GameEx.Game.Info.Emulator_Number.ToString, GameEx.Game.Info.ROM_Name)
+        Text = XML.Read_Last_Played(CydaLor.GameEx.Game.Info.Emulator_Number.ToString, CydaLor.GameEx.Game.Info.ROM_Name)
         ' Comparing a String to Nothing also matches an empty string. An empty value blanks both
         ' title and description, so the row disappears.
         If Text <> Nothing Then
@@ -523,7 +523,7 @@ Public Class Attract_Info
         End If
 
         '---TIME PLAYED---
-        Text = XML.Read_Time(GameEx.Game.Info.Emulator_Number.ToString, GameEx.Game.Info.ROM_Name)
+        Text = XML.Read_Time(CydaLor.GameEx.Game.Info.Emulator_Number.ToString, CydaLor.GameEx.Game.Info.ROM_Name)
         If Text <> Nothing Then
             Label_Time_Played_Title.Text = Custom_Labels.Game.Overall & ":"
             Label_Time_Played_Desc.Text = Times.Seconds_To_Time(Text)
@@ -532,7 +532,7 @@ Public Class Attract_Info
             Label_Time_Played_Desc.Text = ""
         End If
 
-        Text = XML.Read_Times_Played(GameEx.Game.Info.Emulator_Number.ToString, GameEx.Game.Info.ROM_Name)
+        Text = XML.Read_Times_Played(CydaLor.GameEx.Game.Info.Emulator_Number.ToString, CydaLor.GameEx.Game.Info.ROM_Name)
         If Text <> Nothing Then
             ' The play count is appended before Check_Sizes runs, so it is included in the width
             ' that decides whether this label scrolls.

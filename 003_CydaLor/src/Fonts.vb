@@ -10,7 +10,7 @@ Module Fonts
     ' *****************************************
     ' Retrieves The Emulogic Font
     ' *****************************************
-    Public ReadOnly Property EmuLogic(ByVal Size As Single, ByVal Style As System.Drawing.FontStyle) As System.Drawing.Font
+    Public ReadOnly Property EmuLogic(ByVal Size As Single, Optional ByVal Style As System.Drawing.FontStyle = FontStyle.Regular) As System.Drawing.Font
         Get
             ' Ensure The Font Is Loaded
             If cm_emu Is Nothing Then Load_EmuLogic()

@@ -90,7 +90,7 @@ Public Class HiScoreDisplay
             Try
                 Dim doData As New HiScore
                 HiScore_Set = New DataSet
-                HiScore_Set = doData.Fill_Data_Sets(GameEx.Game.Info.ROM_Name)
+                HiScore_Set = doData.Fill_Data_Sets(CydaLor.GameEx.Game.Info.ROM_Name)
             Catch ex As Exception
                 If Logger.Setup.Debug_Mode Then log.Log_Error(ex.Message, "HiSCORE DISPLAY", ex.StackTrace, "New", "HiScoreDisplay")
                 ' On failure the labels keep their designer state and fonts are not applied. The
@@ -178,7 +178,7 @@ Public Class HiScoreDisplay
         Label_10th_UserName.Font = doSmall_Font
 
 
-        Dim dzSize As SizeF = Fonts.Measure_EmuLogic(Label_Announcement.Text)
+        Dim dzSize As SizeF = Fonts.Measure_EmuLogic(Label_Announcement.Text, 18, FontStyle.Regular)
 
         If Logger.Setup.Debug_Mode Then
             log.Log_Data(dzSize.Width, "ANNC TW")

@@ -652,7 +652,7 @@ Public Class Jukebox
 
     ''' <summary>
     ''' Resets all four rows and their scroll flags, then reads the current track from
-    ''' GameEx.Jukebox. The timer handlers set Label_Updating before calling this. The local path
+    ''' CydaLor.GameEx.Jukebox. The timer handlers set Label_Updating before calling this. The local path
     ''' clears it at the end, while the Last.fm path leaves that to Load_LastFM_Info and returns at
     ''' once.
     ''' </summary>
@@ -680,9 +680,9 @@ Public Class Jukebox
         Me.Extra_Start = False
         Me.Extra_Scroll = False
 
-        Song_Name = GameEx.Jukebox.Song
-        Artist_Name = GameEx.Jukebox.Artist
-        Album_Name = GameEx.Jukebox.Album
+        Song_Name = CydaLor.GameEx.Jukebox.Song
+        Artist_Name = CydaLor.GameEx.Jukebox.Artist
+        Album_Name = CydaLor.GameEx.Jukebox.Album
 
         If Settings.Use_LastFM = True Then
 
@@ -835,7 +835,7 @@ Public Class Jukebox
     ''' <summary>
     ''' Searches MEDIA\ALBUMS under the application folder for "Artist_Album" first, then for the
     ''' artist alone; artist "X" with album "Y" tries "X_Y" and then "X". The names come from
-    ''' GameEx.Jukebox, not from the shared fields.
+    ''' CydaLor.GameEx.Jukebox, not from the shared fields.
     ''' </summary>
     Private Sub Setup_Album_Image()
 
@@ -847,9 +847,9 @@ Public Class Jukebox
         Else
             Dim img As Image = Nothing
             Dim dir As String = IO.Path.Combine(Application.StartupPath, "MEDIA\ALBUMS")
-            Dim g As New GameEx.Jukebox
-            Dim Ar As String = Strings.Strip_GameEx_Media_String(GameEx.Jukebox.Artist)
-            Dim Al As String = Strings.Strip_GameEx_Media_String(GameEx.Jukebox.Album)
+            Dim g As New CydaLor.GameEx.Jukebox
+            Dim Ar As String = Strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Artist)
+            Dim Al As String = Strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Album)
             Dim i As String = Searcher.Image_Search(dir, Ar & "_" & Al)
             If i = Nothing Then i = Searcher.Image_Search(dir, Ar)
             ' Image.FromFile keeps the file open for as long as the image exists.
@@ -869,16 +869,16 @@ Public Class Jukebox
     ''' </summary>
     Private Function Check_For_Juke_Update() As Boolean
 
-        If GameEx.Jukebox.Song <> Nothing Then
+        If CydaLor.GameEx.Jukebox.Song <> Nothing Then
 
-            If GameEx.Jukebox.Song <> Song_Name Then
+            If CydaLor.GameEx.Jukebox.Song <> Song_Name Then
 
                 If Logger.Setup.Debug_Mode = True Then
-                    log.Log_Data(GameEx.Jukebox.Song, "JUKEBOX UD REG")
+                    log.Log_Data(CydaLor.GameEx.Jukebox.Song, "JUKEBOX UD REG")
                     log.Log_Data(Song_Name, "JUKEBOX CURRENT")
                 End If
 
-                Song_Name = GameEx.Jukebox.Song
+                Song_Name = CydaLor.GameEx.Jukebox.Song
 
                 Return True
 
@@ -907,7 +907,7 @@ Public Class Jukebox
 
         If Display_Hiding = False Then
 
-            If GameEx.Jukebox.Song <> Nothing Then
+            If CydaLor.GameEx.Jukebox.Song <> Nothing Then
 
                 Delay_Tick = 0
                 Me.Show()

@@ -959,9 +959,9 @@ Public Class Plugin
         End Get
     End Property
 
-    Public ReadOnly Property PluginType() As CydaLor.Objects.Enums.Plugin_Type
+    Public ReadOnly Property PluginType() As GameEx.Plugin_Type
         Get
-            Return CydaLor.Objects.Enums.Plugin_Type.Emulator
+            Return GameEx.Plugin_Type.Emulator
         End Get
     End Property
 
