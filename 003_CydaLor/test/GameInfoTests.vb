@@ -1,0 +1,118 @@
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports Microsoft.Win32
+Imports Xunit
+
+' Game Info keeps its settings below the program's folder, which in a test run is the test
+' host's: the fixture lays a GameEx install there and removes it afterwards.
+Public Class GameExInstall
+    Implements IDisposable
+    Public Shared ReadOnly Root As String = Application.StartupPath
+    Public Shared ReadOnly Folders() As String = {"PLUGINS", "CONFIG", "DATA"}
+
+    Public Sub New()
+        Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx", "InstallLocation", Root)
+        Directory.CreateDirectory(Root & "/CONFIG")
+        File.WriteAllText(Root & "/CONFIG/GameEx.ini", "[General]" & vbCrLf & "XResolution=1280" & vbCrLf & "Language=English" & vbCrLf &
+                          "[EMULATOR_1]" & vbCrLf & "TitleText=Super Nintendo" & vbCrLf & "[Emulator_2]" & vbCrLf & "TitleText=Sega Genesis" & vbCrLf)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Folders
+            If Directory.Exists(Path.Combine(Root, f)) Then Directory.Delete(Path.Combine(Root, f), True)
+        Next
+    End Sub
+End Class
+
+Public Class GameInfoTests
+    Implements IClassFixture(Of GameExInstall)
+    Private Shared ReadOnly Settings As String = GameExInstall.Root & "/PLUGINS/Game Info/Settings.xml"
+
+    Private Shared Function Ptr(ByVal Value As ValueType) As IntPtr
+        Dim p As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(Value))
+        Marshal.StructureToPtr(Value, p, False)
+        Return p
+    End Function
+
+    Private Shared Function Start() As GameEx.Plugin
+        Dim p As New GameEx.Plugin
+        Assert.True(p.Initialize(Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
+        Return p
+    End Function
+
+    Private Shared Function Game(ByVal Command_Line As String) As GameEx.Plugin.Game_Info
+        Dim g As New GameEx.Plugin.Game_Info With {.EmulatorNumber = 1, .EmulatorName = "Super Nintendo", .GameName = "Super Metroid", .ROMName = "smetroid", .ROMPath = "/roms", .CmdLine = Command_Line}
+        g.GameData.Developer = "Nintendo"
+        g.GameData.Year = "1994"
+        Return g
+    End Function
+
+    Private Shared Function Control_Of(Of T As Control)(ByVal Form As Form, ByVal Name As String) As T
+        Return CType(Form.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ' The pop-up Dialog's three lines, or Nothing when none is open; closes it.
+    Private Shared Function Dialog_Lines() As String()
+        Dim d As Dialog = Application.OpenForms.OfType(Of Dialog)().LastOrDefault
+        If d Is Nothing Then Return Nothing
+        Dim Lines = {"Label_Info_1", "Label_Info_2", "Label_Info_3"}.Select(Function(n) Control_Of(Of Label)(d, n).Text.Trim).ToArray
+        d.Close()
+        Return Lines
+    End Function
+
+    <Fact>
+    Public Sub Initialize_WritesDefaultSettingsAndLog()
+        Start().Event_App_Exit()
+        Dim x = File.ReadAllText(Settings)
+        Assert.Contains("<plugin_version>1.2.1</plugin_version>", x)
+        Assert.Contains("<def_gamescr>1</def_gamescr>", x)
+        Assert.Contains("Game Data Plugin v1.2.1", File.ReadAllText(GameExInstall.Root & "/PLUGINS/Game Info/GameInfo.log"))
+    End Sub
+
+    <Fact>
+    Public Sub Configure_ListsEmulatorsAndSaves()
+        Start()
+        Dim c As New GameEx.Config
+        c.Show()
+        Dim Emus = Control_Of(Of ComboBox)(c, "Combo_GX_Emus")
+        Assert.Contains("Super Nintendo", Emus.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        Assert.Contains("Sega Genesis", Emus.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        Control_Of(Of CheckBox)(c, "Check_No_Dialog").Checked = True
+        Control_Of(Of Button)(c, "ButtonSave").PerformClick()
+        c.Close()
+        Assert.Contains("<no_dialog>True</no_dialog>", File.ReadAllText(Settings))
+    End Sub
+
+    <Fact>
+    Public Sub CommandLine_DropsNoInfoTags()
+        Dim p = Start()
+        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(Ptr(Game("Snes9x.exe smetroid.smc [NoInfo]"))))
+        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(Ptr(Game("snes9x.exe smetroid.smc [nogameinfo]"))))
+        Assert.Equal("snes9x.exe x[noinfo]", p.Event_CommandLine(Ptr(Game("snes9x.exe x[noinfo]"))))
+    End Sub
+
+    <Fact>
+    Public Sub Popups_ShowGameFavouriteAndMameList_UnlessNoDialog()
+        Dim x As New CydaLor.XML
+        x.Load(Settings)
+        x.Write_Dialog_Setting(False)
+        x.Save()
+        Dim p = Start()
+        p.Event_GameSelect(Ptr(Game("")))
+        p.Event_GameShowInfo(Ptr(Game("")))
+        Assert.Equal({"Super Metroid", "Super Nintendo", "Nintendo [1994]"}, Dialog_Lines())
+        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Add, Ptr(Game("")))
+        Assert.Equal({"Super Metroid", "was added to favorites!", ""}, Dialog_Lines())
+        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Remove, Ptr(Game("")))
+        Assert.Equal("was removed from favorites!", Dialog_Lines()(1))
+        p.Event_MAMEListUpdate(0, "/roms", "/mame", "mame.exe")
+        Assert.Equal("Updating your MAME game list!", Dialog_Lines()(0))
+
+        x.Load(Settings)
+        x.Write_Dialog_Setting(True)
+        x.Save()
+        p = Start()
+        p.Event_GameShowInfo(Ptr(Game("")))
+        Assert.Null(Dialog_Lines())
+    End Sub
+End Class
