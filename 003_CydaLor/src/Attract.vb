@@ -293,7 +293,7 @@ Public Class Attract
 
             If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
                 ' Image.FromFile keeps the file open until the image is disposed.
-                imgx = Image.FromFile(Image_Path)
+                imgx = Image.FromFile(Image_Path.Replace("\", "/"))
             End If
 
             If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching album art..."), "ATTRACT ALBUM ART")
@@ -313,7 +313,7 @@ Public Class Attract
 
             Dim Image_Path = _searcher.Image_Search(Artist_Path, Gameex_Artist)
             If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
-                imgx = Image.FromFile(Image_Path)
+                imgx = Image.FromFile(Image_Path.Replace("\", "/"))
             End If
             If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching artist art..."), "ATTRACT ALBUM ART")
             PicLogo.Width = 450

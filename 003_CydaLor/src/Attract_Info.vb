@@ -446,7 +446,7 @@ Public Class Attract_Info
         ' Title_Path can be Nothing or empty when Image_Search finds nothing. In either case the
         ' theme's placeholder image is shown.
         If Title_Path <> Nothing And File.Exists(Title_Path) Then
-            Picture_Title.Image = Image.FromFile(Title_Path)
+            Picture_Title.Image = Image.FromFile(Title_Path.Replace("\", "/"))
         Else
             Picture_Title.Image = Themes.Images.Game_No_Image
         End If

@@ -69,7 +69,7 @@ Public Class CP_Config
             ' A stored image that no longer exists falls back to the built-in logo, so the
             ' previous emulator's preview is never left showing.
             If File.Exists(Default_CP) Then
-                Picture_Default_CP.Image = Image.FromFile(Default_CP)
+                Picture_Default_CP.Image = Image.FromFile(Default_CP.Replace("\", "/"))
             Else
                 Picture_Default_CP.Image = My.Resources.GameEx_Logo
             End If

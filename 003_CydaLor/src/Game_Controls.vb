@@ -121,7 +121,7 @@ Public Class Game_Controls
         ' In VB, comparing a string with Nothing also matches "", so an empty path skips loading
         ' and only the background shows.
         If Not CP_Image_Using = Nothing And File.Exists(CP_Image_Using) Then
-            Me.Picture_CP_Image.Image = Image.FromFile(CP_Image_Using)
+            Me.Picture_CP_Image.Image = Image.FromFile(CP_Image_Using.Replace("\", "/"))
         End If
 
         If Logger.Setup.Debug_Mode Then log.Log_Data("Finished loading CP images!", "CP VIEWER")

@@ -853,7 +853,7 @@ Public Class Jukebox
             Dim i As String = Searcher.Image_Search(dir, Ar & "_" & Al)
             If i = Nothing Then i = Searcher.Image_Search(dir, Ar)
             ' Image.FromFile keeps the file open for as long as the image exists.
-            If i <> Nothing And IO.File.Exists(i) Then img = Image.FromFile(i)
+            If i <> Nothing And IO.File.Exists(i) Then img = Image.FromFile(i.Replace("\", "/"))
             If img Is Nothing Then img = Themes.Images.Jukebox_No_Image
             Me.Picture_Snap.Image = img
         End If

@@ -1051,7 +1051,7 @@ Public Class Visualizer
             Dim p As String = s.Image_Search(Game.Info.Snap_Path, Game.Info.ROM_Name)
             If p IsNot Nothing Then
                 ' Image.FromFile keeps the file open until the image is disposed.
-                im = Image.FromFile(p)
+                im = Image.FromFile(p.Replace("\", "/"))
                 Return im
             End If
         End If
@@ -1062,7 +1062,7 @@ Public Class Visualizer
             'Try to get Image from folder
             Dim p As String = s.Image_Search(Game.Info.Title_Path, Game.Info.ROM_Name)
             If p IsNot Nothing Then
-                im = Image.FromFile(p)
+                im = Image.FromFile(p.Replace("\", "/"))
                 Return im
             End If
 
@@ -1084,7 +1084,7 @@ Public Class Visualizer
             'Setup Path
             Dim p As String = s.Image_Search(Game.Info.Title_Path, Game.Info.ROM_Name)
             If p IsNot Nothing Then
-                im = Image.FromFile(p)
+                im = Image.FromFile(p.Replace("\", "/"))
                 Return im
             End If
 
@@ -1096,7 +1096,7 @@ Public Class Visualizer
             'Build Path
             Dim p As String = s.Image_Search(Game.Info.Snap_Path, Game.Info.ROM_Name)
             If p IsNot Nothing Then
-                im = Image.FromFile(p)
+                im = Image.FromFile(p.Replace("\", "/"))
                 Return im
             End If
 

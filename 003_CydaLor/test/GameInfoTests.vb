@@ -115,4 +115,45 @@ Public Class GameInfoTests
         p.Event_GameShowInfo(Ptr(Game("")))
         Assert.Null(Dialog_Lines())
     End Sub
+    <Fact>
+    Public Sub SettingsForms_ThemeControlPanelAndLabels()
+        Start()
+        Dim Themes = GameExInstall.Root & "/PLUGINS/Game Info/Themes"
+        Directory.CreateDirectory(Themes)
+        File.WriteAllText(Themes & "/Neon.xml", "<game_info_theme><theme name=""Neon"" author=""Me""><desc>Bright</desc><logo>neon.png</logo></theme></game_info_theme>")
+        Using b As New Bitmap(4, 4)
+            b.Save(Themes & "/neon.png")
+        End Using
+        Dim t As New Theme_Setup
+        t.Show()
+        Control_Of(Of ComboBox)(t, "Combo_Themes").SelectedIndex = 1
+        Assert.Equal("BY: Me", Control_Of(Of Label)(t, "Label_Author").Text)
+        Assert.Equal(4, Control_Of(Of PictureBox)(t, "Picture_Theme_Logo").Image.Width)
+        Control_Of(Of Button)(t, "Button_Apply").PerformClick()
+        Assert.Equal(Path.GetFullPath(Themes & "/Neon.xml"), GameEx.Config.Theme_XML_Path)
+
+        Dim Emus As New DataTable
+        Emus.Columns.Add("EmuName")
+        Emus.Columns.Add("EmuNum")
+        Emus.Rows.Add("Super Nintendo", "1")
+        Dim c As New CP_Config(Emus)
+        c.Show()
+        Control_Of(Of CheckBox)(c, "Check_Enable_CP").Checked = True
+        Control_Of(Of TextBox)(c, "Text_Ctrl_Path").Text = "/cp"
+        Control_Of(Of CheckBox)(c, "Check_CP_Always_On").Checked = True
+        Control_Of(Of Button)(c, "Button_Apply").PerformClick()
+        Dim x As New CydaLor.XML
+        Assert.Equal("/cp", x.Read_CP_Path("1"))
+        Assert.True(x.Read_CP_Always_On("1"))
+        Control_Of(Of Button)(c, "Button_Remove").PerformClick()
+        Assert.Null(x.Read_CP_Path("1"))
+        c.Close()
+
+        Dim l As New Label_Config
+        l.Show()
+        Control_Of(Of TextBox)(l, "Text_Game_Playing").Text = "NOW:"
+        Control_Of(Of Button)(l, "Button_Apply").PerformClick()
+        Assert.Equal("NOW:", x.Read_Custom_Label("gameplaying"))
+        l.Close()
+    End Sub
 End Class

@@ -109,7 +109,7 @@ Public Class Themes
         If File.Exists(Image_Path) Then
             ' Image.FromFile keeps the file open until the returned image is disposed. A file that
             ' exists but is not a readable image throws here instead of returning Nothing.
-            Return Image.FromFile(Image_Path)
+            Return Image.FromFile(Image_Path.Replace("\", "/"))
         Else
             Return Nothing
         End If

@@ -1120,7 +1120,7 @@ Public Class Plugin
         Game_Image = Nothing
 
         If Not Image_Path = Nothing Then
-            Game_Image = Image.FromFile(Image_Path)
+            Game_Image = Image.FromFile(Image_Path.Replace("\", "/"))
             ' The last argument of Dialog is 15 for game pop-ups.
             diag = New Dialog(Category_Line_One, Category_Line_Two, Category_Line_Three, Game_Image, 15)
 
@@ -1181,7 +1181,7 @@ Public Class Plugin
         Game_Image = Nothing
 
         If Not Image_Path = Nothing Then
-            Game_Image = Image.FromFile(Image_Path)
+            Game_Image = Image.FromFile(Image_Path.Replace("\", "/"))
             menu_diag = New Dialog(Category_Line_One, Category_Line_Two, Category_Line_Three, Game_Image)
 
         Else
@@ -1238,7 +1238,7 @@ Public Class Plugin
         Game_Image = Nothing
 
         If Not Image_Path = Nothing Then
-            Game_Image = Image.FromFile(Image_Path)
+            Game_Image = Image.FromFile(Image_Path.Replace("\", "/"))
             menu_diag = New Dialog(Category_Line_One, Category_Line_Two, Category_Line_Three, Game_Image)
 
         Else
@@ -1374,7 +1374,7 @@ Public Class Plugin
             Game_Image = Nothing
 
             If Not Image_Path = Nothing Then
-                Game_Image = Image.FromFile(Image_Path)
+                Game_Image = Image.FromFile(Image_Path.Replace("\", "/"))
                 emu_diag = New Dialog(Category_Line_One, Category_Line_Two, Category_Line_Three, Game_Image)
 
             Else
@@ -1889,7 +1889,7 @@ Public Class Plugin
                 Dim Image_Path As String = Path_Searcher.Icon_Search(Icon_Rel_Path, CydaLor.GameEx.Game.Info.ROM_Name)
 
                 If Not Image_Path = Nothing And File.Exists(Image_Path) Then
-                    game_icon = Image.FromFile(Image_Path)
+                    game_icon = Image.FromFile(Image_Path.Replace("\", "/"))
                     Return game_icon
                 End If
             End If
@@ -1915,7 +1915,7 @@ Public Class Plugin
                 Dim Image_Path As String = Path_Searcher.Image_Search(Marquee_Path, CydaLor.GameEx.Game.Info.ROM_Name)
 
                 If Not Image_Path = Nothing And File.Exists(Image_Path) Then
-                    Resource_Image = Image.FromFile(Image_Path)
+                    Resource_Image = Image.FromFile(Image_Path.Replace("\", "/"))
                     Return Resource_Image
                 End If
             End If
@@ -1925,7 +1925,7 @@ Public Class Plugin
             Dim Image_Path As String = Path_Searcher.Image_Search(CydaLor.GameEx.Game.Info.Snap_Path, CydaLor.GameEx.Game.Info.ROM_Name)
 
             If Not Image_Path = Nothing And File.Exists(Image_Path) Then
-                Resource_Image = Image.FromFile(Image_Path)
+                Resource_Image = Image.FromFile(Image_Path.Replace("\", "/"))
                 Return Resource_Image
             End If
 
@@ -1950,7 +1950,7 @@ Public Class Plugin
                 Dim Image_Path As String = Path_Searcher.Image_Search(Panel_Path, CydaLor.GameEx.Game.Info.ROM_Name)
 
                 If Not Image_Path = Nothing And File.Exists(Image_Path) Then
-                    Resource_Image = Image.FromFile(Image_Path)
+                    Resource_Image = Image.FromFile(Image_Path.Replace("\", "/"))
                     Return Resource_Image
                 End If
             End If
