@@ -1025,10 +1025,9 @@ Namespace CydaLor
                                 ' duplicate rows for the same ROM are not looked at.
                                 If dr.Item("TimesPlayed").ToString = "" Then Exit For
                                 Dim x As XML = New XML
-                                ' The XML count is looked up by emulator number and game name. The
-                                ' database row, by contrast, was found by ROM file. Both values
-                                ' must describe the same game for the comparison to mean anything.
-                                Dim tp As String = x.Read_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.Game_Name)
+                                ' The XML count is looked up by emulator number and ROM name, the
+                                ' key the play statistics are written under.
+                                Dim tp As String = x.Read_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.ROM_Name)
                                 ' If the XML holds no count for this game, nothing is written
                                 ' here. Only an existing XML count can be raised; a missing one is
                                 ' never created.
@@ -1044,7 +1043,7 @@ Namespace CydaLor
                                         ' and XML 3, the XML is set to "7". With database 2 and
                                         ' XML 5, the XML stays at 5. Equal counts are left alone.
                                         If tpDB > tpXML Then
-                                            x.Write_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.Game_Name, tpDB.ToString)
+                                            x.Write_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.ROM_Name, tpDB.ToString)
                                         End If
                                     Catch ex As Exception
                                         'Just cant make it an integer.
@@ -1062,13 +1061,13 @@ Namespace CydaLor
                             If dr.Item("RomFile").ToString = Game.Info.Rom_With_Ext Then 'Only funky code has no ext, unless user is dumb.
                                 If dr.Item("TimesPlayed").ToString = "" Then Exit For
                                 Dim x As XML = New XML
-                                Dim tp As String = x.Read_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.Game_Name)
+                                Dim tp As String = x.Read_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.ROM_Name)
                                 If tp <> "" Then
                                     Try
                                         Dim tpXML As Integer = CInt(tp)
                                         Dim tpDB As Integer = CInt(dr.Item("TimesPlayed").ToString)
                                         If tpDB > tpXML Then
-                                            x.Write_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.Game_Name, tpDB.ToString)
+                                            x.Write_Times_Played(Game.Info.Emulator_Number.ToString, Game.Info.ROM_Name, tpDB.ToString)
                                         End If
                                     Catch ex As Exception
                                         'Just cant make it an integer.
