@@ -67,7 +67,7 @@ Public Class Config
 
         Dim data As New CydaLor.GameEx.DataTables
 
-        Emu_Table = data.Build_Emu_List(False)
+        Emu_Table = CydaLor.GameEx.DataTables.Build_Emu_List()
         ' Sorted by name. Build_Emu_ComboBox must keep using this view so indexes stay aligned.
         Emu_View = data.Sort_Table(Emu_Table, "EmuName", True)
 
@@ -193,7 +193,7 @@ Public Class Config
         add = add_cmd.ShowDialog
 
         ' The settings file is written only when the dialog returns OK.
-        If add = Windows.Forms.DialogResult.OK Then
+        If add = System.Windows.Forms.DialogResult.OK Then
             xml.Save()
             ' Rebuilding selects the first emulator. Restoring the saved index then returns to the
             ' same emulator and reloads its process list.
@@ -219,7 +219,7 @@ Public Class Config
 
         add = add_cmd.ShowDialog
 
-        If add = Windows.Forms.DialogResult.OK Then
+        If add = System.Windows.Forms.DialogResult.OK Then
             xml.Save()
             Me.Build_Emu_ComboBox()
             Me.Combo_Emu_Select.SelectedIndex = emu_index

@@ -665,6 +665,7 @@ Public Class Plugin
     If Info.ROMName <> Nothing And Info.ROMName <> "" Then
       CydaLor.GameEx.Game.Info.ROM_Name = Info.ROMName
     End If
+    CydaLor.GameEx.Game.Info.Cmd_Line = Info.CmdLine
     If Info.RomFilter <> Nothing And Info.RomFilter <> "" Then
       CydaLor.GameEx.Game.Info.ROM_Filter = Info.RomFilter
     End If

@@ -112,6 +112,11 @@ Namespace CydaLor
 #Region " DATATABLE STRUCTURE "
 
         Public Class DataTables
+            ''' <summary>A view of the table sorted on one column, ascending or descending.</summary>
+            Public Function Sort_Table(ByVal Data_Table As DataTable, ByVal Column_Name As String, Optional ByVal Order_By_Asc As Boolean = True) As DataView
+                Return New DataView(Data_Table) With {.Sort = Column_Name & If(Order_By_Asc, " ASC", " DESC")}
+            End Function
+
             ''' <summary>
             ''' Data table of Emulators data available from GameEx.INI via EMULATOR_XX sections,
             ''' the MAME emulator and Daphne.

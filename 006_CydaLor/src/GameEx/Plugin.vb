@@ -246,7 +246,7 @@ Public Class Plugin
         'admins to configure any settings related to your plugin.
         'It is recommended you create 1 form per config screen you need.
 
-        Dim ConfigWindow As New Config
+        Dim ConfigWindow As New Global.Config
         ConfigWindow.ShowDialog()
 
     End Sub
@@ -872,6 +872,7 @@ Public Class Plugin
         If (Not Info.ROMName = Nothing) And (Not Info.ROMName = "") Then
             CydaLor.GameEx.Game.Info.ROM_Name = Info.ROMName
         End If
+        CydaLor.GameEx.Game.Info.Cmd_Line = Info.CmdLine
         If (Not Info.RomFilter = Nothing) And (Not Info.RomFilter = "") Then
             CydaLor.GameEx.Game.Info.ROM_Filter = Info.RomFilter
         End If
