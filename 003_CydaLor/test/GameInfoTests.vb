@@ -1,42 +1,13 @@
 Imports System.IO
-Imports System.Runtime.InteropServices
-Imports Microsoft.Win32
 Imports Xunit
-
-' Game Info keeps its settings below the program's folder, which in a test run is the test
-' host's: the fixture lays a GameEx install there and removes it afterwards.
-Public Class GameExInstall
-    Implements IDisposable
-    Public Shared ReadOnly Root As String = Application.StartupPath
-    Public Shared ReadOnly Folders() As String = {"PLUGINS", "CONFIG", "DATA"}
-
-    Public Sub New()
-        Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx", "InstallLocation", Root)
-        Directory.CreateDirectory(Root & "/CONFIG")
-        File.WriteAllText(Root & "/CONFIG/GameEx.ini", "[General]" & vbCrLf & "XResolution=1280" & vbCrLf & "Language=English" & vbCrLf &
-                          "[EMULATOR_1]" & vbCrLf & "TitleText=Super Nintendo" & vbCrLf & "[Emulator_2]" & vbCrLf & "TitleText=Sega Genesis" & vbCrLf)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Folders
-            If Directory.Exists(Path.Combine(Root, f)) Then Directory.Delete(Path.Combine(Root, f), True)
-        Next
-    End Sub
-End Class
 
 Public Class GameInfoTests
     Implements IClassFixture(Of GameExInstall)
     Private Shared ReadOnly Settings As String = GameExInstall.Root & "/PLUGINS/Game Info/Settings.xml"
 
-    Private Shared Function Ptr(ByVal Value As ValueType) As IntPtr
-        Dim p As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(Value))
-        Marshal.StructureToPtr(Value, p, False)
-        Return p
-    End Function
-
     Private Shared Function Start() As GameEx.Plugin
         Dim p As New GameEx.Plugin
-        Assert.True(p.Initialize(Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
+        Assert.True(p.Initialize(GameExInstall.Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
         Return p
     End Function
 
@@ -47,15 +18,11 @@ Public Class GameInfoTests
         Return g
     End Function
 
-    Private Shared Function Control_Of(Of T As Control)(ByVal Form As Form, ByVal Name As String) As T
-        Return CType(Form.Controls.Find(Name, True)(0), T)
-    End Function
-
     ' The pop-up Dialog's three lines, or Nothing when none is open; closes it.
     Private Shared Function Dialog_Lines() As String()
         Dim d As Dialog = Application.OpenForms.OfType(Of Dialog)().LastOrDefault
         If d Is Nothing Then Return Nothing
-        Dim Lines = {"Label_Info_1", "Label_Info_2", "Label_Info_3"}.Select(Function(n) Control_Of(Of Label)(d, n).Text.Trim).ToArray
+        Dim Lines = {"Label_Info_1", "Label_Info_2", "Label_Info_3"}.Select(Function(n) GameExInstall.Control_Of(Of Label)(d, n).Text.Trim).ToArray
         d.Close()
         Return Lines
     End Function
@@ -74,11 +41,11 @@ Public Class GameInfoTests
         Start()
         Dim c As New GameEx.Config
         c.Show()
-        Dim Emus = Control_Of(Of ComboBox)(c, "Combo_GX_Emus")
+        Dim Emus = GameExInstall.Control_Of(Of ComboBox)(c, "Combo_GX_Emus")
         Assert.Contains("Super Nintendo", Emus.Items.Cast(Of Object).Select(Function(i) i.ToString))
         Assert.Contains("Sega Genesis", Emus.Items.Cast(Of Object).Select(Function(i) i.ToString))
-        Control_Of(Of CheckBox)(c, "Check_No_Dialog").Checked = True
-        Control_Of(Of Button)(c, "ButtonSave").PerformClick()
+        GameExInstall.Control_Of(Of CheckBox)(c, "Check_No_Dialog").Checked = True
+        GameExInstall.Control_Of(Of Button)(c, "ButtonSave").PerformClick()
         c.Close()
         Assert.Contains("<no_dialog>True</no_dialog>", File.ReadAllText(Settings))
     End Sub
@@ -86,9 +53,9 @@ Public Class GameInfoTests
     <Fact>
     Public Sub CommandLine_DropsNoInfoTags()
         Dim p = Start()
-        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(Ptr(Game("Snes9x.exe smetroid.smc [NoInfo]"))))
-        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(Ptr(Game("snes9x.exe smetroid.smc [nogameinfo]"))))
-        Assert.Equal("snes9x.exe x[noinfo]", p.Event_CommandLine(Ptr(Game("snes9x.exe x[noinfo]"))))
+        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(GameExInstall.Ptr(Game("Snes9x.exe smetroid.smc [NoInfo]"))))
+        Assert.Equal("snes9x.exe smetroid.smc", p.Event_CommandLine(GameExInstall.Ptr(Game("snes9x.exe smetroid.smc [nogameinfo]"))))
+        Assert.Equal("snes9x.exe x[noinfo]", p.Event_CommandLine(GameExInstall.Ptr(Game("snes9x.exe x[noinfo]"))))
     End Sub
 
     <Fact>
@@ -98,12 +65,12 @@ Public Class GameInfoTests
         x.Write_Dialog_Setting(False)
         x.Save()
         Dim p = Start()
-        p.Event_GameSelect(Ptr(Game("")))
-        p.Event_GameShowInfo(Ptr(Game("")))
+        p.Event_GameSelect(GameExInstall.Ptr(Game("")))
+        p.Event_GameShowInfo(GameExInstall.Ptr(Game("")))
         Assert.Equal({"Super Metroid", "Super Nintendo", "Nintendo [1994]"}, Dialog_Lines())
-        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Add, Ptr(Game("")))
+        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Add, GameExInstall.Ptr(Game("")))
         Assert.Equal({"Super Metroid", "was added to favorites!", ""}, Dialog_Lines())
-        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Remove, Ptr(Game("")))
+        p.Event_Favourites(GameEx.Plugin.Favourites_Type.Remove, GameExInstall.Ptr(Game("")))
         Assert.Equal("was removed from favorites!", Dialog_Lines()(1))
         p.Event_MAMEListUpdate(0, "/roms", "/mame", "mame.exe")
         Assert.Equal("Updating your MAME game list!", Dialog_Lines()(0))
@@ -112,7 +79,7 @@ Public Class GameInfoTests
         x.Write_Dialog_Setting(True)
         x.Save()
         p = Start()
-        p.Event_GameShowInfo(Ptr(Game("")))
+        p.Event_GameShowInfo(GameExInstall.Ptr(Game("")))
         Assert.Null(Dialog_Lines())
     End Sub
     <Fact>
@@ -126,10 +93,10 @@ Public Class GameInfoTests
         End Using
         Dim t As New Theme_Setup
         t.Show()
-        Control_Of(Of ComboBox)(t, "Combo_Themes").SelectedIndex = 1
-        Assert.Equal("BY: Me", Control_Of(Of Label)(t, "Label_Author").Text)
-        Assert.Equal(4, Control_Of(Of PictureBox)(t, "Picture_Theme_Logo").Image.Width)
-        Control_Of(Of Button)(t, "Button_Apply").PerformClick()
+        GameExInstall.Control_Of(Of ComboBox)(t, "Combo_Themes").SelectedIndex = 1
+        Assert.Equal("BY: Me", GameExInstall.Control_Of(Of Label)(t, "Label_Author").Text)
+        Assert.Equal(4, GameExInstall.Control_Of(Of PictureBox)(t, "Picture_Theme_Logo").Image.Width)
+        GameExInstall.Control_Of(Of Button)(t, "Button_Apply").PerformClick()
         Assert.Equal(Path.GetFullPath(Themes & "/Neon.xml"), GameEx.Config.Theme_XML_Path)
 
         Dim Emus As New DataTable
@@ -138,21 +105,21 @@ Public Class GameInfoTests
         Emus.Rows.Add("Super Nintendo", "1")
         Dim c As New CP_Config(Emus)
         c.Show()
-        Control_Of(Of CheckBox)(c, "Check_Enable_CP").Checked = True
-        Control_Of(Of TextBox)(c, "Text_Ctrl_Path").Text = "/cp"
-        Control_Of(Of CheckBox)(c, "Check_CP_Always_On").Checked = True
-        Control_Of(Of Button)(c, "Button_Apply").PerformClick()
+        GameExInstall.Control_Of(Of CheckBox)(c, "Check_Enable_CP").Checked = True
+        GameExInstall.Control_Of(Of TextBox)(c, "Text_Ctrl_Path").Text = "/cp"
+        GameExInstall.Control_Of(Of CheckBox)(c, "Check_CP_Always_On").Checked = True
+        GameExInstall.Control_Of(Of Button)(c, "Button_Apply").PerformClick()
         Dim x As New CydaLor.XML
         Assert.Equal("/cp", x.Read_CP_Path("1"))
         Assert.True(x.Read_CP_Always_On("1"))
-        Control_Of(Of Button)(c, "Button_Remove").PerformClick()
+        GameExInstall.Control_Of(Of Button)(c, "Button_Remove").PerformClick()
         Assert.Null(x.Read_CP_Path("1"))
         c.Close()
 
         Dim l As New Label_Config
         l.Show()
-        Control_Of(Of TextBox)(l, "Text_Game_Playing").Text = "NOW:"
-        Control_Of(Of Button)(l, "Button_Apply").PerformClick()
+        GameExInstall.Control_Of(Of TextBox)(l, "Text_Game_Playing").Text = "NOW:"
+        GameExInstall.Control_Of(Of Button)(l, "Button_Apply").PerformClick()
         Assert.Equal("NOW:", x.Read_Custom_Label("gameplaying"))
         l.Close()
     End Sub
