@@ -3,6 +3,9 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 Imports Xunit
 
+' The tests share the install folder and the registry, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The plug-ins keep their settings below the program's folder, which in a test run is the test
 ' host's: the fixture lays a GameEx install there and removes it afterwards. Shared by the
 ' plug-ins' tests.
@@ -13,6 +16,7 @@ Public Class GameExInstall
 
     Public Sub New()
         Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx", "InstallLocation", Root)
+        Registry.LocalMachine.DeleteSubKeyTree("Software\GameEx\LCD", False)
         Directory.CreateDirectory(Root & "/CONFIG")
         File.WriteAllText(Root & "/CONFIG/GameEx.ini", "[General]" & vbCrLf & "XResolution=1280" & vbCrLf & "Language=English" & vbCrLf &
                           "[EMULATOR_1]" & vbCrLf & "TitleText=Super Nintendo" & vbCrLf & "[Emulator_2]" & vbCrLf & "TitleText=Sega Genesis" & vbCrLf)

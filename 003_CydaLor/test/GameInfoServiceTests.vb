@@ -1,0 +1,93 @@
+Imports System.IO
+Imports System.Data.SQLite
+Imports Xunit
+
+' Play statistics, the high-score list and the update notice. The web services are the stand-in
+' (stubs/WebServices) that .ci/run starts, with their host names mapped to this machine.
+Public Class GameInfoServiceTests
+    Implements IClassFixture(Of GameExInstall)
+    Private Shared ReadOnly Folder As String = GameExInstall.Root & "/PLUGINS/Game Info"
+
+    Private Shared Function Start() As GameEx.Plugin
+        Dim p As New GameEx.Plugin
+        Assert.True(p.Initialize(GameExInstall.Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
+        Return p
+    End Function
+
+    Private Shared Function Game() As IntPtr
+        Dim g As New GameEx.Plugin.Game_Info With {.EmulatorNumber = 1, .EmulatorName = "Super Nintendo", .GameName = "Super Metroid", .ROMName = "smetroid", .ROMPath = "/roms"}
+        g.GameData.Description = "smetroid.smc"
+        Return GameExInstall.Ptr(g)
+    End Function
+
+    <Fact>
+    Public Sub Stats_MergeTheDatabaseCountAndCountThePlay_UnlessTheEmulatorIsDisabled()
+        Directory.CreateDirectory(GameExInstall.Root & "/DATA")
+        Using db As New SQLiteConnection("Data Source=" & GameExInstall.Root & "/DATA/data.db3;Version=3;")
+            db.Open()
+            Using c As New SQLiteCommand("CREATE TABLE IF NOT EXISTS Data(RomFile TEXT, Favorite TEXT, TimesPlayed TEXT); DELETE FROM Data; INSERT INTO Data VALUES(@rom, 'True', @times)", db)
+                c.Parameters.AddWithValue("@rom", "smetroid.smc")
+                c.Parameters.AddWithValue("@times", "7")
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim x As New CydaLor.XML
+        x.Load(Folder & "/Settings.xml")
+        x.Write_Times_Played("1", "smetroid", "3")
+        x.Write_Emu_Disabled("1", "False")
+        x.Save()
+        Dim p = Start()
+        p.Event_GameSelect(Game())
+        p.Event_GameRun(Game())
+        p.Event_GameExit(Game())
+        Assert.Equal("8", x.Read_Times_Played("1", "smetroid"))
+        Assert.NotEqual("", x.Read_Last_Played("1", "smetroid"))
+
+        x.Write_Emu_Disabled("1", "True")
+        p.Event_GameRun(Game())
+        p.Event_GameExit(Game())
+        Assert.Equal("8", x.Read_Times_Played("1", "smetroid"))
+    End Sub
+
+    <Fact>
+    Public Sub HiScoreList_IsReplacedOnlyWhenItsUpdatedTextDiffers()
+        Dim Local = Folder & "/HiScore.xml"
+        Start()
+        File.Delete(Local)
+        Dim hs As New CydaLor.HiScore
+        hs.Update_HiScore_XML()
+        Assert.True(hs.Is_HiScore("pacman"))
+        Assert.False(hs.Is_HiScore("dkong"))
+        Dim Scores As DataSet = hs.Fill_Data_Sets("pacman")
+        Assert.Equal(4, Scores.Tables("HighScores").Rows.Count)
+        Assert.Equal("BLINKY", Scores.Tables("HighScores").Rows(0)("UserName"))
+        Assert.Equal("December tournament: Pac-Man and Galaga!", Scores.Tables("Notes").Rows(0)("Headline"))
+
+        File.WriteAllText(Local, "<hiscores><updated>2026-12-01</updated><annc>kept</annc></hiscores>")
+        hs.Update_HiScore_XML()
+        Assert.Contains("kept", File.ReadAllText(Local))
+        File.WriteAllText(Local, "<hiscores><updated>2026-11-01</updated><annc>old</annc></hiscores>")
+        hs.Update_HiScore_XML()
+        Assert.Contains("BLINKY", File.ReadAllText(Local))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateNotice_ShowsWhenTheListHasANewerVersion()
+        Dim x As New CydaLor.XML
+        x.Load(Folder & "/Settings.xml")
+        x.Write_Update_Setting(True)
+        x.Write_Dialog_Setting(False)
+        x.Save()
+        Dim p = Start()
+        For i = 1 To 300
+            If GameEx.Plugin.Updater_Info.Show_Update Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("1.2.2", GameEx.Plugin.Updater_Info.Available_Version)
+        For i = 1 To 6
+            p.Event_Timer(Game())
+        Next
+        Assert.False(GameEx.Plugin.Updater_Info.Show_Update)
+        Assert.NotEmpty(Application.OpenForms.OfType(Of Dialog)())
+    End Sub
+End Class
