@@ -8,12 +8,6 @@ Public Class GameInfoServiceTests
     Implements IClassFixture(Of GameExInstall)
     Private Shared ReadOnly Folder As String = GameExInstall.Root & "/PLUGINS/Game Info"
 
-    Private Shared Function Start() As GameEx.Plugin
-        Dim p As New GameEx.Plugin
-        Assert.True(p.Initialize(GameExInstall.Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
-        Return p
-    End Function
-
     Private Shared Function Game() As IntPtr
         Dim g As New GameEx.Plugin.Game_Info With {.EmulatorNumber = 1, .EmulatorName = "Super Nintendo", .GameName = "Super Metroid", .ROMName = "smetroid", .ROMPath = "/roms"}
         g.GameData.Description = "smetroid.smc"
@@ -36,7 +30,7 @@ Public Class GameInfoServiceTests
         x.Write_Times_Played("1", "smetroid", "3")
         x.Write_Emu_Disabled("1", "False")
         x.Save()
-        Dim p = Start()
+        Dim p = GameInfoTests.Start()
         p.Event_GameSelect(Game())
         p.Event_GameRun(Game())
         p.Event_GameExit(Game())
@@ -52,7 +46,7 @@ Public Class GameInfoServiceTests
     <Fact>
     Public Sub HiScoreList_IsReplacedOnlyWhenItsUpdatedTextDiffers()
         Dim Local = Folder & "/HiScore.xml"
-        Start()
+        GameInfoTests.Start()
         File.Delete(Local)
         Dim hs As New CydaLor.HiScore
         hs.Update_HiScore_XML()
@@ -78,7 +72,7 @@ Public Class GameInfoServiceTests
         x.Write_Update_Setting(True)
         x.Write_Dialog_Setting(False)
         x.Save()
-        Dim p = Start()
+        Dim p = GameInfoTests.Start()
         For i = 1 To 300
             If GameEx.Plugin.Updater_Info.Show_Update Then Exit For
             Threading.Thread.Sleep(100)
@@ -88,6 +82,8 @@ Public Class GameInfoServiceTests
             p.Event_Timer(Game())
         Next
         Assert.False(GameEx.Plugin.Updater_Info.Show_Update)
-        Assert.NotEmpty(Application.OpenForms.OfType(Of Dialog)())
+        Dim Shown = Application.OpenForms.OfType(Of Dialog)().ToList
+        Assert.NotEmpty(Shown)
+        Shown.ForEach(Sub(d) d.Close())
     End Sub
 End Class

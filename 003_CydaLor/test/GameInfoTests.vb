@@ -5,7 +5,7 @@ Public Class GameInfoTests
     Implements IClassFixture(Of GameExInstall)
     Private Shared ReadOnly Settings As String = GameExInstall.Root & "/PLUGINS/Game Info/Settings.xml"
 
-    Private Shared Function Start() As GameEx.Plugin
+    Friend Shared Function Start() As GameEx.Plugin
         Dim p As New GameEx.Plugin
         Assert.True(p.Initialize(GameExInstall.Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
         Return p
@@ -122,5 +122,12 @@ Public Class GameInfoTests
         GameExInstall.Control_Of(Of Button)(l, "Button_Apply").PerformClick()
         Assert.Equal("NOW:", x.Read_Custom_Label("gameplaying"))
         l.Close()
+    End Sub
+    <Fact>
+    Public Sub Strings_CleanNamesForLookupsAndMediaFiles()
+        Dim str As New CydaLor.Strings
+        Assert.Equal("One More Time", str.Remove_Bracketed_Text("One More Time (Radio Edit) [2001] {Live} <b>"))
+        Assert.Equal("Street Fighter II. The World", str.Strip_GameEx_Media_String("Street Fighter II.. The World!?"))
+        Assert.Equal("bca", str.Scroll_Text("abc"))
     End Sub
 End Class

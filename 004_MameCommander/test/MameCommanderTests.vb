@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 Imports Xunit
 
@@ -15,12 +14,6 @@ Public Class MameCommanderTests
         File.WriteAllText(Root & "/CONFIG/GameEx.ini", "[General]" & vbCrLf & "MamePath=" & Path.GetDirectoryName(Mame) & vbCrLf & "MameExe=mame.exe" & vbCrLf)
     End Sub
 
-    Private Shared Function Ptr(ByVal Value As ValueType) As IntPtr
-        Dim p As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(Value))
-        Marshal.StructureToPtr(Value, p, False)
-        Return p
-    End Function
-
     ' Initializes the plug-in as the host does, on a Settings.xml written first by Settings.
     Private Shared Function Start(Optional ByVal Settings As Action(Of MameCommander.XML) = Nothing) As GameEx.Plugin
         If File.Exists(Plugin_Folder & "/Settings.xml") Then File.Delete(Plugin_Folder & "/Settings.xml")
@@ -31,12 +24,12 @@ Public Class MameCommanderTests
             x.Save()
         End If
         Dim p As New GameEx.Plugin
-        Assert.True(p.Initialize(Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
+        Assert.True(p.Initialize(GameExInstall.Ptr(New GameEx.GameExInfo With {.GameExVersion = "11.0"})))
         Return p
     End Function
 
     Private Shared Function Game(ByVal Emulator As Integer, ByVal Command_Line As String) As IntPtr
-        Return Ptr(New GameEx.Plugin.Game_Info With {.EmulatorNumber = Emulator, .ROMName = "pacman", .ROMPath = "/roms", .CmdLine = Command_Line})
+        Return GameExInstall.Ptr(New GameEx.Plugin.Game_Info With {.EmulatorNumber = Emulator, .ROMName = "pacman", .ROMPath = "/roms", .CmdLine = Command_Line})
     End Function
 
     <Fact>
