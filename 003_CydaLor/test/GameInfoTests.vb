@@ -130,4 +130,12 @@ Public Class GameInfoTests
         Assert.Equal("Street Fighter II. The World", str.Strip_GameEx_Media_String("Street Fighter II.. The World!?"))
         Assert.Equal("bca", str.Scroll_Text("abc"))
     End Sub
+    <Fact>
+    Public Sub AttractMode_OpensOnTheScreenSaverAndClosesOnStandby()
+        Dim p = Start()
+        p.Event_ScreenSaver(CydaLor.Objects.Enums.Screensaver_Type.Attract)
+        Assert.Single(Application.OpenForms.OfType(Of Attract)())
+        p.Event_ScreenSaver(CydaLor.Objects.Enums.Screensaver_Type.Standby)
+        Assert.Empty(Application.OpenForms.OfType(Of Attract)())
+    End Sub
 End Class
