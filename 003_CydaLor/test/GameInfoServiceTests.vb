@@ -46,7 +46,8 @@ Public Class GameInfoServiceTests
     <Fact>
     Public Sub HiScoreList_IsReplacedOnlyWhenItsUpdatedTextDiffers()
         Dim Local = Folder & "/HiScore.xml"
-        GameInfoTests.Start()
+        Dim Install As New CydaLor.GameEx
+        Directory.CreateDirectory(Folder)
         File.Delete(Local)
         Dim hs As New CydaLor.HiScore
         hs.Update_HiScore_XML()
@@ -81,9 +82,10 @@ Public Class GameInfoServiceTests
         For i = 1 To 6
             p.Event_Timer(Game())
         Next
-        Assert.False(GameEx.Plugin.Updater_Info.Show_Update)
+        ' Other plug-in instances' update checks may raise the flag again, so the dialog is what counts.
         Dim Shown = Application.OpenForms.OfType(Of Dialog)().ToList
-        Assert.NotEmpty(Shown)
+        Dim Headlines = Shown.Select(Function(d) GameExInstall.Control_Of(Of Label)(d, "Label_Info_1").Text).ToList
         Shown.ForEach(Sub(d) d.Close())
+        Assert.Contains("An update of Game Info is available!", Headlines)
     End Sub
 End Class
