@@ -14,20 +14,21 @@ Module Host
     Private Plugin_Type As Type
     Private UI As Control
     Private Game As ValueType
+    Private Game_Pointer As IntPtr
 
     Sub Main(ByVal Args() As String)
         Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx", "InstallLocation", Application.StartupPath)
         Dim Assembly_In As Assembly = Assembly.LoadFrom(Path.GetFullPath(Args(0)))
         Plugin_Type = Assembly_In.GetType("GameEx.Plugin", True)
         Plugin = Activator.CreateInstance(Plugin_Type)
-        Game = Activator.CreateInstance(Plugin_Type.GetNestedType("Game_Info"))
+        Set_Game(Activator.CreateInstance(Plugin_Type.GetNestedType("Game_Info")))
         UI = New Control
         UI.CreateControl()
         Dim Info As ValueType = Activator.CreateInstance(Find_Type(Assembly_In, "GameEx.GameExInfo"))
         Info.GetType.GetField("GameExVersion").SetValue(Info, "11.0")
         Print("Initialize", Call_Plugin("Initialize", To_Pointer(Info)))
         Dim Timer As New Timer With {.Interval = 250, .Enabled = True}
-        AddHandler Timer.Tick, Sub() Call_Plugin("Event_Timer", To_Pointer(Game))
+        AddHandler Timer.Tick, Sub() Call_Plugin("Event_Timer", Game_Pointer)
         Dim Reader As New Threading.Thread(AddressOf Read_Commands) With {.IsBackground = True}
         Reader.Start()
         Application.Run()
@@ -51,6 +52,17 @@ Module Host
         Dim Pointer As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(Value.GetType))
         Marshal.StructureToPtr(Value, Pointer, False)
         Return Pointer
+    End Function
+
+    ' Makes Value the current game and marshals it once for the host's calls, freeing the last one.
+    Private Function Set_Game(ByVal Value As ValueType) As IntPtr
+        If Game_Pointer <> IntPtr.Zero Then
+            Marshal.DestroyStructure(Game_Pointer, Game.GetType)
+            Marshal.FreeHGlobal(Game_Pointer)
+        End If
+        Game = Value
+        Game_Pointer = To_Pointer(Value)
+        Return Game_Pointer
     End Function
 
     Private Sub Print(ByVal Name As String, ByVal Result As Object)
@@ -123,17 +135,17 @@ Module Host
         Dim Rest() As String = Words.Skip(1).ToArray
         Select Case Words(0)
             Case "configure" : Call_Plugin("Configure")
-            Case "select" : Game = Game_From(Rest) : Call_Plugin("Event_GameSelect", To_Pointer(Game))
-            Case "show" : Game = Game_From(Rest) : Call_Plugin("Event_GameShowInfo", To_Pointer(Game))
-            Case "run" : Game = Game_From(Rest) : Print("Event_GameRun", Call_Plugin("Event_GameRun", To_Pointer(Game)))
-            Case "cmdline" : Game = Game_From(Rest) : Print("Event_CommandLine", Call_Plugin("Event_CommandLine", To_Pointer(Game)))
-            Case "exit" : Game = Game_From(Rest) : Call_Plugin("Event_GameExit", To_Pointer(Game))
+            Case "select" : Call_Plugin("Event_GameSelect", Set_Game(Game_From(Rest)))
+            Case "show" : Call_Plugin("Event_GameShowInfo", Set_Game(Game_From(Rest)))
+            Case "run" : Print("Event_GameRun", Call_Plugin("Event_GameRun", Set_Game(Game_From(Rest))))
+            Case "cmdline" : Print("Event_CommandLine", Call_Plugin("Event_CommandLine", Set_Game(Game_From(Rest))))
+            Case "exit" : Call_Plugin("Event_GameExit", Set_Game(Game_From(Rest)))
             Case "play" : Play(Rest)
             Case "favourite"
-                Game = Game_From(Rest.Skip(1).ToArray)
+                Set_Game(Game_From(Rest.Skip(1).ToArray))
                 Dim Method As MethodInfo = Plugin_Type.GetMethod("Event_Favourites")
                 Dim Kind As Object = [Enum].ToObject(Method.GetParameters(0).ParameterType, If(Rest(0) = "remove", 1, 0))
-                Print("Event_Favourites", Call_Plugin("Event_Favourites", Kind, If(Method.GetParameters(1).ParameterType Is GetType(IntPtr), To_Pointer(Game), Game)))
+                Print("Event_Favourites", Call_Plugin("Event_Favourites", Kind, If(Method.GetParameters(1).ParameterType Is GetType(IntPtr), Game_Pointer, Game)))
             Case "menu" : Print("Event_MenuChange", Call_Plugin("Event_MenuChange", CInt(Rest(0))))
             Case "control" : Print("Event_GameExControl", Call_Plugin("Event_GameExControl", CInt(Rest(0))))
             Case "key" : Print("Input_Keyboard", Call_Plugin("Input_Keyboard", CInt(Rest(0)), False))
@@ -154,9 +166,8 @@ Module Host
 
     ' As the host launches a game: run, the command line, the program itself, then exit.
     Private Sub Play(ByVal Fields() As String)
-        Game = Game_From(Fields)
-        Print("Event_GameRun", Call_Plugin("Event_GameRun", To_Pointer(Game)))
-        Dim Command_Line As String = CStr(Call_Plugin("Event_CommandLine", To_Pointer(Game)))
+        Print("Event_GameRun", Call_Plugin("Event_GameRun", Set_Game(Game_From(Fields))))
+        Dim Command_Line As String = CStr(Call_Plugin("Event_CommandLine", Game_Pointer))
         Print("Event_CommandLine", Command_Line)
         If Not String.IsNullOrEmpty(Command_Line) Then
             Dim Words() As String = Split_Words(Command_Line.Replace("\", "/"))
@@ -169,7 +180,7 @@ Module Host
                 Console.WriteLine("could not start " & Words(0) & ": " & ex.Message)
             End Try
         End If
-        Call_Plugin("Event_GameExit", To_Pointer(Game))
+        Call_Plugin("Event_GameExit", Game_Pointer)
     End Sub
 
     ' The host writes the playing song under its LCD key; no argument clears it.
