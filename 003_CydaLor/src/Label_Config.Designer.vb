@@ -573,7 +573,7 @@ Partial Class Label_Config
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Label_Config"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Customize Labels"
         Me.Group_Game.ResumeLayout(False)
         Me.Group_Game.PerformLayout()

@@ -164,6 +164,7 @@ Public Class Label_Config
         ' This is the only save for the captions. If it throws, Custom_Labels already hold the new
         ' values, the file does not, and the form stays open.
         xml.Save()
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 

@@ -46,6 +46,15 @@ Public Class GameInfoTests
         Assert.Contains("Sega Genesis", Emus.Items.Cast(Of Object).Select(Function(i) i.ToString))
         GameExInstall.Control_Of(Of CheckBox)(c, "Check_No_Dialog").Checked = True
         GameExInstall.Control_Of(Of Button)(c, "ButtonSave").PerformClick()
+        ' A per-emulator screen is typed one-based and kept as typed.
+        Dim Screen = GameExInstall.Control_Of(Of TextBox)(c, "Text_Emu_Screen")
+        Emus.SelectedIndex = 2
+        Screen.Text = "1"
+        GameExInstall.Control_Of(Of Button)(c, "Button_Apply_Emu").PerformClick()
+        Emus.SelectedIndex = 0
+        Emus.SelectedIndex = 2
+        Assert.Equal("1", Screen.Text)
+        Assert.Equal(0, New CydaLor.XML().Read_Emu_Screen("1"))
         c.Close()
         Assert.Contains("<no_dialog>True</no_dialog>", File.ReadAllText(Settings))
     End Sub

@@ -1035,9 +1035,8 @@ Public Class XML
         End If
         '// Create the node reader
         Dim emuScreen As XmlNode
-        ' Zero doubles as "no usable value". A failed CInt leaves it at 0, and so does a stored
-        ' "1" after the subtraction.
-        Dim currentScreen As Integer = 0
+        ' -1 stands for "no usable value": a failed CInt leaves it so.
+        Dim currentScreen As Integer = -1
         emuScreen = xmlfile.SelectSingleNode("game_info/emulator[@number='" & emulator & "']/screen")
         '// If the node isnt null
         If Not emuScreen Is Nothing Then
@@ -1048,18 +1047,18 @@ Public Class XML
             End If
             '// Return the integer
             Try
-                ' The stored number is reduced by one, so "3" gives 2. CInt rounds numeric text
-                ' half to even before the subtraction, so "2.5" becomes 2 and then 1. Non-numeric
-                ' text throws and is caught below.
-                currentScreen = CInt(tmpString) - 1
+                ' The stored number is already zero-based (Config reduces it by one, as it does
+                ' the default screens). CInt rounds numeric text half to even, so "2.5" becomes 2.
+                ' Non-numeric text throws and is caught below.
+                currentScreen = CInt(tmpString)
             Catch ex As Exception
-                ' Logged even outside debug mode. currentScreen stays 0, so the default screen is
+                ' Logged even outside debug mode. currentScreen stays -1, so the default screen is
                 ' used.
                 log.Log_Error("Problem loading the Emu Screen! Returning default screen...", "EMU SCREEN RESULT", "Read_Emu_Screen", "XML")
             End Try
-            ' Any nonzero result is returned as it is, including negative numbers from a stored
-            ' value of 0 or below.
-            If Not currentScreen = 0 Then
+            ' Any other result is returned as it is, including negative numbers from a stored
+            ' value below -1.
+            If Not currentScreen = -1 Then
                 If Logger.Setup.Debug_Mode Then
                     log.Log_Data("Sending out screen #" & currentScreen.ToString, "EMU SCREEN RESULT", "Read_Emu_Screen", "XML")
                 End If
@@ -1070,8 +1069,8 @@ Public Class XML
                 log.Log_Data("No node found!", "EMU SCREEN", "Read_Emu_Screen", "XML")
             End If
         End If
-        ' Reached when the screen element is missing or the adjusted value is 0. The default game
-        ' screen is returned as stored, without the minus-one step applied above.
+        ' Reached when the screen element is missing or its value is unusable. The default game
+        ' screen is returned as stored.
         Return Read_Default_Game_Screen()
     End Function
 

@@ -295,7 +295,7 @@ Partial Class Config
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStrip_Themes, Me.ToolStrip_CPanel, Me.ToolStrip_FAQ_Viewer, Me.ToolStrip_Labels})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStrip_Themes, Me.ToolStrip_CPanel, Me.ToolStrip_Labels, Me.ToolStrip_FAQ_Viewer})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(303, 24)
