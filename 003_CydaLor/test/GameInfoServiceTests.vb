@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Data.SQLite
 Imports Xunit
 
-' Play statistics, the high-score list and the update notice. The web services are the stand-in
+' Play statistics, the high-score list, the update notice and the jukebox's Last.fm lookups. The web services are the stand-in
 ' (stubs/WebServices) that .ci/run starts, with their host names mapped to this machine.
 Public Class GameInfoServiceTests
     Implements IClassFixture(Of GameExInstall)
@@ -87,5 +87,39 @@ Public Class GameInfoServiceTests
         Dim Headlines = Shown.Select(Function(d) GameExInstall.Control_Of(Of Label)(d, "Label_Info_1").Text).ToList
         Shown.ForEach(Sub(d) d.Close())
         Assert.Contains("An update of Game Info is available!", Headlines)
+    End Sub
+
+    <Fact>
+    Public Sub Jukebox_ShowsTheSongAndItsLastFmSummary()
+        GameInfoTests.Start().Event_App_Exit()
+        Dim Settings As New Xml.XmlDocument
+        Settings.Load(Folder & "/Settings.xml")
+        For Each Setting In {"lfm=True", "lfm_url=http://www.last.fm/2.0/", "lfm_key=test"}
+            Settings.SelectSingleNode("game_info/settings").AppendChild(Settings.CreateElement(Setting.Split("="c)(0))).InnerText = Setting.Split("="c)(1)
+        Next
+        Settings.Save(Folder & "/Settings.xml")
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx\LCD", "Artist", "Daft Punk")
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx\LCD", "Album", "Discovery")
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx\LCD", "SongMovie", "One More Time")
+        Dim p = GameInfoTests.Start()
+        For i = 1 To 100
+            If Jukebox.Settings.Use_LastFM Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        For i = 1 To 6
+            p.Event_Timer(Game())
+        Next
+        Dim j As Jukebox = Application.OpenForms.OfType(Of Jukebox)().Single
+        Dim Song = GameExInstall.Control_Of(Of Label)(j, "LabelSong")
+        Dim Extra = GameExInstall.Control_Of(Of Label)(j, "LabelExtra")
+        For i = 1 To 100
+            Application.DoEvents()
+            If Extra.Text.StartsWith("The first single") Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\GameEx\LCD")
+        j.Close()
+        Assert.Equal("One More Time", Song.Text)
+        Assert.StartsWith("The first single", Extra.Text)
     End Sub
 End Class

@@ -18,6 +18,13 @@ Namespace CydaLor
 
         ''' <summary>Asks the service for one method; Nothing when it can't be reached or says no.</summary>
         Private Shared Function Ask(ByVal Method As String, ByVal ParamArray Arguments() As String) As XmlElement
+            Dim Answer As XmlDocument = Request(Method, Arguments)
+            If Answer Is Nothing OrElse Answer.DocumentElement.GetAttribute("status") <> "ok" Then Return Nothing
+            Return CType(Answer.DocumentElement.FirstChild, XmlElement)
+        End Function
+
+        ''' <summary>The service's answer to one method, whatever its status; Nothing when it can't be reached.</summary>
+        Private Shared Function Request(ByVal Method As String, ByVal Arguments() As String) As XmlDocument
             Try
                 Dim Settings As New XmlDocument
                 Settings.Load(IO.Path.Combine(Application.StartupPath, "PLUGINS\Game Info\Settings.xml"))
@@ -30,8 +37,7 @@ Namespace CydaLor
                 Next
                 Dim Answer As New XmlDocument
                 Answer.Load(Query)
-                If Answer.DocumentElement.GetAttribute("status") <> "ok" Then Return Nothing
-                Return CType(Answer.DocumentElement.FirstChild, XmlElement)
+                Return Answer
             Catch
                 Return Nothing
             End Try
@@ -99,7 +105,7 @@ Namespace CydaLor
         Public Class Workers
             ''' <summary>True when the service answers at all.</summary>
             Public Shared Function Check_Connection() As Boolean
-                Return Ask("artist.getInfo", "artist", "Cher") IsNot Nothing
+                Return Request("artist.getInfo", {"artist", "Cher"}) IsNot Nothing
             End Function
 
             ''' <summary>The image at Url, or Nothing when it can't be had.</summary>
