@@ -86,8 +86,9 @@ Public Class inireadernet
         key = key.Trim().ToLower()
         Dim i As Integer
         ' Sections(ii + 1) always exists because the sentinel has no brackets and so is never
-        ' matched.
-        For i = seekpos To CType(SectionsSeek(ii + 1), Int32)
+        ' matched. A next header's seek is one past its line, so the section ends two lines
+        ' before it; the sentinel's seek is the last line itself.
+        For i = seekpos To CType(SectionsSeek(ii + 1), Int32) - If(ii + 1 < SectionsSeek.Count - 1, 2, 0)
             ' Only the first "=" splits key from value, so "url=a=b" returns "a=b".
             If (INI2(i) = key & "=") Then Return RemoveDoubleQuotes(Mid(INI(i), InStr(INI(i), "=") + 1).Trim())
         Next
@@ -117,7 +118,7 @@ Public Class inireadernet
         ' Also reached when nothing is loaded; Write then appends a new section.
         If (seekpos = -1) Then Return False ' Section does not exist
         Dim i As Integer
-        For i = seekpos To CType(SectionsSeek(ii + 1), Int32)
+        For i = seekpos To CType(SectionsSeek(ii + 1), Int32) - If(ii + 1 < SectionsSeek.Count - 1, 2, 0)
             ' The key is matched as given, without lowercasing; Write lowercases it first. A
             ' matched line is rewritten as key=value, losing its spacing and case.
             If InStr(INI2(i), key & "=") = 1 Then
@@ -313,6 +314,7 @@ Public Class inireadernet
         ' mark.
         Dim tw As System.IO.TextWriter, t As System.IO.Stream = System.IO.File.Create(Filename)
         tw = New System.IO.StreamWriter(t, System.Text.Encoding.Unicode)
+        tw.NewLine = vbCrLf
 
         ' Create the file
         Dim i As Integer

@@ -31,15 +31,17 @@ Public Class ExtThemesTests
         Directory.Delete(src, True)
     End Sub
 
-    Private Sub Fresh(ParamArray folders() As String)
-        For Each f In folders
+    ' Removes folders and archives a test uses, which a failed run may have left.
+    Private Sub Fresh(ParamArray paths() As String)
+        For Each f In paths
             If Directory.Exists(f) Then Directory.Delete(f, True)
+            If File.Exists(f) Then File.Delete(f)
         Next
     End Sub
 
     <Fact>
     Public Sub Themes_ClearsThemesXAndExtractsIntoThemes()
-        Fresh(Dir & "/Themes", Dir & "/ThemesX")
+        Fresh(Dir & "/Themes", Dir & "/ThemesX", "/themes.7z")
         Directory.CreateDirectory(Dir & "/ThemesX/a/b")
         File.WriteAllText(Dir & "/ThemesX/a/b/old.xml", "old")
         Pack("/themes.7z", "Neon/theme.xml", "<theme/>")
@@ -51,7 +53,7 @@ Public Class ExtThemesTests
 
     <Fact>
     Public Sub Manual_ExtractsIntoGs_AndMissingArchiveDoesNothing()
-        Fresh("/gs")
+        Fresh("/gs", "/GameManualViewer.7z")
         Run("MANUAL")
         Assert.False(Directory.Exists("/gs"))
         Pack("/GameManualViewer.7z", "viewer.txt", "v")
@@ -66,7 +68,7 @@ Public Class ExtThemesTests
 
     <Fact>
     Public Sub Database_ExtractsIntoDataEmulators()
-        Fresh(Dir & "/DATA")
+        Fresh(Dir & "/DATA", "/databases.7z")
         Pack("/databases.7z", "MAME.xml", "<menu/>")
         Run("database")
         Assert.True(File.Exists(Dir & "/DATA/EMULATORS/MAME.xml"))
@@ -75,22 +77,23 @@ Public Class ExtThemesTests
 
     <Fact>
     Public Sub Demo_MergesImportIni_OrIsSkippedWhenConfigured()
-        Fresh(Dir & "/demo", Dir & "/data", Dir & "/config")
+        Fresh(Dir & "/demo", Dir & "/data", Dir & "/config", "/demo.7z")
         Directory.CreateDirectory(Dir & "/data")
         Directory.CreateDirectory(Dir & "/config")
-        File.WriteAllText(Dir & "/config/gameex.ini", "[General]" & vbCrLf & "Theme=Default" & vbCrLf)
-        Pack("/demo.7z", "gamelist.txt", "pacman", "gameex-import.ini", "[EMULATOR_1]" & vbCrLf & "ROMPATH=[APPPATH]\ROMS" & vbCrLf & "[INTERNAL]" & vbCrLf & "X=1" & vbCrLf)
+        File.WriteAllText(Dir & "/config/gameex.ini", "[General]" & vbCrLf & "Theme=Default" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "Language=French" & vbCrLf)
+        Pack("/demo.7z", "gamelist.txt", "pacman", "gameex-import.ini", "[General]" & vbCrLf & "Language=English" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "ROMPATH=[APPPATH]\ROMS" & vbCrLf & "Enabled=True" & vbCrLf & "[INTERNAL]" & vbCrLf & "X=1" & vbCrLf)
         Run("demo")
         Assert.Equal("pacman", File.ReadAllText(Dir & "/data/gamelist.txt"))
         Dim ini = File.ReadAllText(Dir & "/config/gameex.ini")
         Assert.Contains("rompath=" & Dir & "\ROMS", ini)
-        Assert.Contains("Theme=Default", ini)
+        ' A key goes into its own section only, not into the next one.
+        Assert.Contains("[General]" & vbCrLf & "Theme=Default" & vbCrLf & "language=English" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "Language=French", ini)
         Assert.DoesNotContain("X=1", ini)
         Assert.False(File.Exists("/demo.7z"))
 
+        ' The file written above now reads as configured (Enabled=True), so the next demo is dropped.
         Fresh(Dir & "/demo", Dir & "/data")
         Directory.CreateDirectory(Dir & "/data")
-        File.WriteAllText(Dir & "/config/gameex.ini", "[EMULATOR_3]" & vbCrLf & "Enabled=False" & vbCrLf)
         Pack("/demo.7z", "gamelist.txt", "pacman")
         Run("demo")
         Assert.False(Directory.Exists(Dir & "/demo"))
@@ -100,7 +103,7 @@ Public Class ExtThemesTests
 
     <Fact>
     Public Sub Steam_ExtractsIntoMediaSteam()
-        Fresh(Dir & "/MEDIA")
+        Fresh(Dir & "/MEDIA", "/steam.7z")
         Pack("/steam.7z", "WRAPPERS/portal.bat", "run")
         Run("steam")
         Assert.True(File.Exists(Dir & "/MEDIA/STEAM/WRAPPERS/portal.bat"))
@@ -111,7 +114,7 @@ Public Class ExtThemesTests
     <Fact>
     Public Sub Xbmc_ExtractsAddonAndRewritesItsPath()
         Dim config = Path.Combine(Dir, "xdg")
-        Fresh(config)
+        Fresh(config, Dir & "/plugin.program.gameex.7z")
         Directory.CreateDirectory(config & "/xbmc/addons")
         Pack(Dir & "/plugin.program.gameex.7z", "plugin.program.gameex/resources/lib/gameex_plugin.py", "path = 'c:\\gameex\\data'")
         Run("xbmc", config)
