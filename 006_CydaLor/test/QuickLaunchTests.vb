@@ -13,9 +13,10 @@ Public Class QuickLaunchTests
     Private Shared ReadOnly Script As String = Path.Combine(Path.GetTempPath(), "quicklaunch-test.sh")
     Private Shared ReadOnly Record As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "launched.log")
 
-    ' A switch of each type for emulator 1, each starting a script that records its arguments.
+    ' A switch of each type for emulator 1, each starting a script that records its arguments
+    ' and runs on a moment, as a program does.
     Private Shared Function Start() As GameEx.Plugin
-        File.WriteAllText(Script, "#!/bin/sh" & vbLf & "echo ""$*"" >> """ & Record & """" & vbLf)
+        File.WriteAllText(Script, "#!/bin/sh" & vbLf & "echo ""$*"" >> """ & Record & """" & vbLf & "sleep 1" & vbLf)
         Process.Start("chmod", "+x " & Script).WaitForExit()
         File.Delete(Record)
         Directory.CreateDirectory(Path.GetDirectoryName(Settings))

@@ -173,7 +173,10 @@ Module Host
             Dim Words() As String = Split_Words(Command_Line.Replace("\", "/"))
             Try
                 Using Game_Process As Process = Process.Start(New ProcessStartInfo(Words(0), String.Join(" ", Words.Skip(1).Select(Function(w) """" & w & """"))) With {.UseShellExecute = False})
-                    Game_Process.WaitForExit()
+                    ' The host's loop runs on while the game plays, so the timer still reaches the plug-in.
+                    Do Until Game_Process.WaitForExit(50)
+                        Application.DoEvents()
+                    Loop
                     Print("game exit code", Game_Process.ExitCode)
                 End Using
             Catch ex As Exception
