@@ -151,8 +151,9 @@ Public Class Configuration
         If (MAME_Path Is Nothing) = True Or File.Exists(MAME_Path) = False Then
             Dim a As New Notice("OH NO!!!", "Your MAME exe is not specified or does not exist!" & Environment.NewLine & "Please check your GameEx MAME settings and try again!", "MAME Error!", Nothing)
             a.ShowDialog()
-            ' Exit Sub keeps the loader thread from starting after the form has been closed.
-            Close()
+            ' Exit Sub keeps the loader thread from starting after the form has been closed. The
+            ' form closes once this handler has returned.
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 

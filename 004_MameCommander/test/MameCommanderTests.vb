@@ -133,6 +133,7 @@ Public Class MameCommanderTests
         m.Create_XML(Root & "/mame.xml")
         Assert.True(m.Load_XML(Root & "/mame.xml"))
         Assert.Equal("0.139", m.Get_MAME_XML_Version())
+        Assert.Equal("5", m.Get_All_Games_Count())
         Dim found As DataTable = m.Search_MAME(MameCommander.MAME.Search_Type.Rom_Name, "pacman")
         Assert.Equal("Pac-Man (Midway)", found.Rows(0)("gamename"))
         Assert.Equal("puckman", found.Rows(0)("cloneof"))

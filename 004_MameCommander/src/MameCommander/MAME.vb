@@ -208,12 +208,12 @@ Namespace MameCommander
         '''     games in MAME.XML and so forth.
         ''' </remarks>
         Public Function Get_All_Games_Count() As String
-            ' Counts only game elements directly under the root element. The result is that count
-            ' minus one, so 1000 game elements give "999" and none give "-1".
+            ' Counts only game elements directly under the root element, so 1000 game elements
+            ' give "1000" and none give "0".
             Dim docElement As XmlElement = m_mamexml.DocumentElement
             Dim xmlQuery As String = "game"
             Dim nodeList As XmlNodeList = docElement.SelectNodes(xmlQuery)
-            Dim value As Integer = nodeList.Count - 1
+            Dim value As Integer = nodeList.Count
             Dim valuestring As String = value.ToString()
             Return valuestring
         End Function
