@@ -31,7 +31,7 @@ Public Class Preview_Img
             ' Nothing and an empty string both fall back to white.
             If Font_Color <> Nothing And Font_Color <> "" Then
                 Font_Color = Font_Color.Replace("#", "")
-                NewColor = System.Drawing.ColorTranslator.FromHtml(Font_Color)
+                NewColor = System.Drawing.ColorTranslator.FromHtml("#" & Font_Color)
             Else
                 NewColor = Color.White
             End If

@@ -96,7 +96,7 @@ Public Class GameInfoTests
         Start()
         Dim Themes = GameExInstall.Root & "/PLUGINS/Game Info/Themes"
         Directory.CreateDirectory(Themes)
-        File.WriteAllText(Themes & "/Neon.xml", "<game_info_theme><theme name=""Neon"" author=""Me""><desc>Bright</desc><logo>neon.png</logo></theme></game_info_theme>")
+        File.WriteAllText(Themes & "/Neon.xml", "<game_info_theme><theme name=""Neon"" author=""Me""><desc>Bright</desc><logo>neon.png</logo></theme><font><color>#FFD700</color></font></game_info_theme>")
         Using b As New Bitmap(4, 4)
             b.Save(Themes & "/neon.png")
         End Using
@@ -105,6 +105,11 @@ Public Class GameInfoTests
         GameExInstall.Control_Of(Of ComboBox)(t, "Combo_Themes").SelectedIndex = 1
         Assert.Equal("BY: Me", GameExInstall.Control_Of(Of Label)(t, "Label_Author").Text)
         Assert.Equal(4, GameExInstall.Control_Of(Of PictureBox)(t, "Picture_Theme_Logo").Image.Width)
+        ' The preview banner writes in the theme's font colour.
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(GameExInstall.Control_Of(Of PictureBox)(t, "Picture_Preview"), {EventArgs.Empty})
+        Dim ip = Application.OpenForms.OfType(Of Preview_Img)().Last
+        Assert.Equal(Color.Gold.ToArgb, GameExInstall.Control_Of(Of Label)(ip, "Label_Theme").ForeColor.ToArgb)
+        ip.Close()
         GameExInstall.Control_Of(Of Button)(t, "Button_Apply").PerformClick()
         Assert.Equal(Path.GetFullPath(Themes & "/Neon.xml"), GameEx.Config.Theme_XML_Path)
 

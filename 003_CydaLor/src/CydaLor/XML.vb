@@ -1102,7 +1102,7 @@ Public Class XML
             screen = xmlfile.CreateElement("screen")
             ' Appended only when newly created, and an existing element is updated in place, so
             ' each emulator keeps one screen element. The value is stored raw, and Read_Emu_Screen
-            ' subtracts one when reading it.
+            ' returns it as it is.
             emuElement.AppendChild(screen)
         Else
             '// Set the element to the node found
@@ -2162,7 +2162,7 @@ Public Class XML
 
         '// If the node isnt null
         If Not gscreen Is Nothing Then
-            ' Unlike Read_Emu_Screen, the stored value is returned one-based, with nothing
+            ' As in Read_Emu_Screen, the stored value is returned as it is, with nothing
             ' subtracted.
             Dim screen As Integer
             Try
