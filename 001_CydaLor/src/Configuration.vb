@@ -191,6 +191,13 @@ Public Class Configuration
         Button_Save.Enabled = False
     End Sub
 
+    Private Sub Setting_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_Mount_Cmd.TextChanged, Text_Unmount_Cmd.TextChanged, Check_Debug.CheckedChanged
+        ' Editing a command or the debug setting counts as an unsaved change.
+        If Combo_Emulator.SelectedIndex >= 0 Then
+            Button_Save.Enabled = True
+        End If
+    End Sub
+
     Private Sub Button_Browse_DT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Browse_DT.Click
         ' Declare variables
         Dim r As DialogResult
