@@ -135,16 +135,16 @@ Public Class Searcher
         ' brackets are not removed as one group.
         Input_String = System.Text.RegularExpressions.Regex.Replace(Input_String, RegExp, "")
         'Strip square bracketed text.
-        RegExp = "\[([^)]*)\]"
+        RegExp = "\[([^\]]*)\]"
         Input_String = System.Text.RegularExpressions.Regex.Replace(Input_String, RegExp, "")
         'Strip curly bracketed text. 
-        RegExp = "\{([^)]*)\}"
+        RegExp = "\{([^}]*)\}"
         Input_String = System.Text.RegularExpressions.Regex.Replace(Input_String, RegExp, "")
         'Strip tartan signed bracketed text.
-        RegExp = "\<([^)]*)\>"
+        RegExp = "\<([^>]*)\>"
         Input_String = System.Text.RegularExpressions.Regex.Replace(Input_String, RegExp, "")
         'Strip any inbetween spaces and the outside 
-        Input_String = Input_String.Replace("  ", " ")
+        Input_String = System.Text.RegularExpressions.Regex.Replace(Input_String, " {2,}", " ")
         ' The trim removes the space left when a group sat at the start or end of the name.
         Input_String = Input_String.Trim()
 
