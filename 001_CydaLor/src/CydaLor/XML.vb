@@ -27,7 +27,7 @@ Public Class XML
 
         ' The folder must exist before Create, because the writer cannot open a file in a missing
         ' directory.
-        If Directory.Exists(xml_dir) = False Then
+        If String.IsNullOrEmpty(xml_dir) = False AndAlso Directory.Exists(xml_dir) = False Then
             Directory.CreateDirectory(xml_dir)
         End If
 
