@@ -95,9 +95,14 @@ Public Class Launcher
         vd_loader.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
 
         vd_loader.Start()
-        ' This returns once the started tool's message loop goes idle, so the caller continues
-        ' only after the tool is ready for input.
-        vd_loader.WaitForInputIdle()
+        ' For a tool with a message loop this returns once the loop goes idle, so the caller
+        ' continues only after the tool is ready for input.
+        Try
+            vd_loader.WaitForInputIdle()
+        Catch ex As InvalidOperationException
+            ' The tool has no message loop or has already exited, so there is nothing to wait for.
+        End Try
+        vd_loader.Dispose()
 
     End Sub
 
