@@ -7,7 +7,7 @@ Partial Class Attract
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
 
         Try
-            PicLogo.Dispose()
+            If disposing AndAlso PicLogo IsNot Nothing AndAlso Not PicLogo.IsDisposed Then PicLogo.Dispose()
         Catch ex As Exception
             Threading.Thread.Sleep(1000)
             'Dunno why this errors out.  If you know give me a holler
