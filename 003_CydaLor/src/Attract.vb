@@ -20,7 +20,7 @@ Public Class Attract
     Private Album_Updating As Boolean = False
     ''' <summary>
     ''' With Total_Ticks at 3, these 4000 ms ticks move the logo every 12 seconds. Elapsed is raised
-    ''' by System.Timers.Timer, not on the form's message loop.
+    ''' on the form's thread through SynchronizingObject.
     ''' </summary>
     Private Pic_Timer As New System.Timers.Timer(4000)
     Private Watch_Timer As New System.Timers.Timer(1000)  'Check if the juke is playing
@@ -49,6 +49,8 @@ Public Class Attract
         Pic_Timer.Enabled = False
         Watch_Timer.Enabled = False
         Album_Timer.Enabled = False
+        Pic_Timer.SynchronizingObject = Me
+        Album_Timer.SynchronizingObject = Me
 
 
         Theme_Logo_Image = CydaLor.Themes.Images.Attract_Logo_Image
@@ -58,9 +60,9 @@ Public Class Attract
         AddHandler Album_Timer.Elapsed, New ElapsedEventHandler(AddressOf Album_Elapsed_Handler)
 
         ' A screen number of 0 means none was set, so Default_Screen is used. Screen.AllScreens is
-        ' zero-based, so it needs more than _Scr entries or this line throws.
+        ' zero-based, so an index past the last screen falls back to the last one.
         If _Scr = 0 Then _Scr = Settings.Default_Screen
-        Dim Screen_Area As Screen = Screen.AllScreens(_Scr)
+        Dim Screen_Area As Screen = Screen.AllScreens(Math.Min(_Scr, Screen.AllScreens.Length - 1))
 
         ' Initialize form
         Me.StartPosition = FormStartPosition.Manual
@@ -165,9 +167,9 @@ Public Class Attract
             'make sure the logo has room if album art is not being used.. 
             If Not (CydaLor.GameEx.Jukebox.Song = Nothing) Then
                 If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Using album art for logo!"), "ATTRACT RANDOMIZE")
-                ' This widens the y range by 175, so the logo can sit up to 175 px lower than the
-                ' full logo height would allow.
-                Dim Small_Height As Integer = Height - 175
+                ' This narrows the y range by 175, so the logo sits at least 175 px higher than the
+                ' full logo height alone would need.
+                Dim Small_Height As Integer = Height + 175
                 _y = Random_Pic.Next(Area_Height - Small_Height)
             End If
 
@@ -267,89 +269,98 @@ Public Class Attract
     Shared _Scr As Integer = 0
 
     Private Sub Get_Album_Art()
-
-        Dim _searcher As New CydaLor.Searcher
-        Dim _strings As New CydaLor.Strings
-
-        If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Getting album art for logo!"), "ATTRACT ALBUM ART")
-        ' The logo stays hidden until the next Randomize_Pic_Location makes it visible.
-        PicLogo.Visible = False  ' hide the image while it is moving
-
-        Dim imgx As Image = Nothing
-
-        If Not (CydaLor.GameEx.Jukebox.Artist = Nothing) And Not (CydaLor.GameEx.Jukebox.Song = Nothing) Then
-            Dim Album_Path As String = IO.Path.Combine(Application.StartupPath, "MEDIA\ALBUMS")
-            Dim _jukebox As New CydaLor.GameEx.Jukebox
-            Dim Gameex_Artist As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Artist)
-            Dim Gameex_Album As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Album)
-
-            ' Album art is looked for as "Artist_Album", then falls back to the artist name alone
-            ' in the same folder.
-            Dim Image_Path = _searcher.Image_Search(Album_Path, (Gameex_Artist & "_" & Gameex_Album))
-            If Image_Path = Nothing Then
-                'We didnt find album art, so look for Artist image
-                Image_Path = _searcher.Image_Search(Album_Path, Gameex_Artist)
-            End If
-
-            If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
-                ' Image.FromFile keeps the file open until the image is disposed.
-                imgx = Image.FromFile(Image_Path.Replace("\", "/"))
-            End If
-
-            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching album art..."), "ATTRACT ALBUM ART")
-            ' The box size depends on the match: 350x350 when artist and song are known, 450x400
-            ' for artist only, and 250x250 for Last.FM art. Zoom scales the art to fit while
-            ' keeping its aspect ratio.
-            PicLogo.Width = 350
-            PicLogo.Height = 350
-            PicLogo.SizeMode = PictureBoxSizeMode.Zoom
-        ElseIf Not (CydaLor.GameEx.Jukebox.Artist = Nothing) Then
-            'no album found
-
-            'Check for Artist pic
-            Dim Artist_Path As String = IO.Path.Combine(Application.StartupPath, "MEDIA\ALBUMS")
-            Dim _jukebox As New CydaLor.GameEx.Jukebox
-            Dim Gameex_Artist As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Artist)
-
-            Dim Image_Path = _searcher.Image_Search(Artist_Path, Gameex_Artist)
-            If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
-                imgx = Image.FromFile(Image_Path.Replace("\", "/"))
-            End If
-            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching artist art..."), "ATTRACT ALBUM ART")
-            PicLogo.Width = 450
-            PicLogo.Height = 400
-            PicLogo.SizeMode = PictureBoxSizeMode.Zoom
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Get_Album_Art))
+            Return
         End If
 
-        'See if we have an image loaded yet, if not use default image
-        If imgx Is Nothing Then
-            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("No artwork found! Using default image!"), "ATTRACT ALBUM ART")
-            ' Falls back to the theme logo, with the same 600x400 clamp as Attract_Load.
-            imgx = CydaLor.Themes.Images.Attract_Logo_Image
-            'Scale the logo down
-            If CydaLor.Themes.Images.Attract_Logo_Image.Width <= 600 And CydaLor.Themes.Images.Attract_Logo_Image.Height <= 400 Then
-                PicLogo.Width = imgx.Width
-                PicLogo.Height = imgx.Height
-            Else
-                If CydaLor.Themes.Images.Attract_Logo_Image.Width <= 600 Then
-                    PicLogo.Width = CydaLor.Themes.Images.Attract_Logo_Image.Width
-                Else
-                    PicLogo.Width = 600
+        Try
+            Dim _searcher As New CydaLor.Searcher
+            Dim _strings As New CydaLor.Strings
+
+            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Getting album art for logo!"), "ATTRACT ALBUM ART")
+            ' The logo stays hidden until the next Randomize_Pic_Location makes it visible.
+            PicLogo.Visible = False  ' hide the image while it is moving
+
+            Dim imgx As Image = Nothing
+
+            If Not (CydaLor.GameEx.Jukebox.Artist = Nothing) And Not (CydaLor.GameEx.Jukebox.Song = Nothing) Then
+                Dim Album_Path As String = IO.Path.Combine(Application.StartupPath, "MEDIA\ALBUMS")
+                Dim _jukebox As New CydaLor.GameEx.Jukebox
+                Dim Gameex_Artist As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Artist)
+                Dim Gameex_Album As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Album)
+
+                ' Album art is looked for as "Artist_Album", then falls back to the artist name alone
+                ' in the same folder.
+                Dim Image_Path = _searcher.Image_Search(Album_Path, (Gameex_Artist & "_" & Gameex_Album))
+                If Image_Path = Nothing Then
+                    'We didnt find album art, so look for Artist image
+                    Image_Path = _searcher.Image_Search(Album_Path, Gameex_Artist)
                 End If
 
-                If CydaLor.Themes.Images.Attract_Logo_Image.Height <= 400 Then
-                    PicLogo.Height = CydaLor.Themes.Images.Attract_Logo_Image.Height
+                If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
+                    ' Image.FromFile keeps the file open until the image is disposed.
+                    imgx = Image.FromFile(Image_Path.Replace("\", "/"))
+                End If
+
+                If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching album art..."), "ATTRACT ALBUM ART")
+                ' The box size depends on the match: 350x350 when artist and song are known, 450x400
+                ' for artist only, and 250x250 for Last.FM art. Zoom scales the art to fit while
+                ' keeping its aspect ratio.
+                PicLogo.Width = 350
+                PicLogo.Height = 350
+                PicLogo.SizeMode = PictureBoxSizeMode.Zoom
+            ElseIf Not (CydaLor.GameEx.Jukebox.Artist = Nothing) Then
+                'no album found
+
+                'Check for Artist pic
+                Dim Artist_Path As String = IO.Path.Combine(Application.StartupPath, "MEDIA\ALBUMS")
+                Dim _jukebox As New CydaLor.GameEx.Jukebox
+                Dim Gameex_Artist As String = _strings.Strip_GameEx_Media_String(CydaLor.GameEx.Jukebox.Artist)
+
+                Dim Image_Path = _searcher.Image_Search(Artist_Path, Gameex_Artist)
+                If Not (Image_Path = Nothing) And IO.File.Exists(Image_Path) Then
+                    imgx = Image.FromFile(Image_Path.Replace("\", "/"))
+                End If
+                If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Searching artist art..."), "ATTRACT ALBUM ART")
+                PicLogo.Width = 450
+                PicLogo.Height = 400
+                PicLogo.SizeMode = PictureBoxSizeMode.Zoom
+            End If
+
+            'See if we have an image loaded yet, if not use default image
+            If imgx Is Nothing Then
+                If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("No artwork found! Using default image!"), "ATTRACT ALBUM ART")
+                ' Falls back to the theme logo, with the same 600x400 clamp as Attract_Load.
+                imgx = CydaLor.Themes.Images.Attract_Logo_Image
+                'Scale the logo down
+                If CydaLor.Themes.Images.Attract_Logo_Image.Width <= 600 And CydaLor.Themes.Images.Attract_Logo_Image.Height <= 400 Then
+                    PicLogo.Width = imgx.Width
+                    PicLogo.Height = imgx.Height
                 Else
-                    PicLogo.Height = 400
+                    If CydaLor.Themes.Images.Attract_Logo_Image.Width <= 600 Then
+                        PicLogo.Width = CydaLor.Themes.Images.Attract_Logo_Image.Width
+                    Else
+                        PicLogo.Width = 600
+                    End If
+
+                    If CydaLor.Themes.Images.Attract_Logo_Image.Height <= 400 Then
+                        PicLogo.Height = CydaLor.Themes.Images.Attract_Logo_Image.Height
+                    Else
+                        PicLogo.Height = 400
+                    End If
                 End If
             End If
-        End If
 
-        PicLogo.Image = imgx
-        PicLogo.SizeMode = PictureBoxSizeMode.Zoom
+            PicLogo.Image = imgx
+            PicLogo.SizeMode = PictureBoxSizeMode.Zoom
 
-        If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Album art search completed!"), "ATTRACT ALBUM ART")
-        Album_Updating = False
+            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Album art search completed!"), "ATTRACT ALBUM ART")
+        Catch ex As Exception
+            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Error(("Could not load album art!"), "ATTRACT ALBUM ART")
+        Finally
+            Album_Updating = False
+        End Try
     End Sub
     Private Sub Get_LFM_Album_Art()
 
@@ -357,7 +368,7 @@ Public Class Attract
 
         ' Waits so the Last.FM album and track info has time to be filled in before it is read.
         Threading.Thread.Sleep(8000) 'give up to 8 seconds to find them images!
-        PicLogo.Visible = False 'hide album image 
+        If Me.InvokeRequired Then Run_On_Form_Thread(Me, New MethodInvoker(Sub() PicLogo.Visible = False)) 'hide album image 
 
         Dim ImagX As Image = Nothing
 
@@ -382,21 +393,28 @@ Public Class Attract
         Next
 
         If Not ImagX Is Nothing Then
-
-            PicLogo.Width = 250
-            PicLogo.Height = 250
-
-            PicLogo.Image = ImagX
-            PicLogo.SizeMode = PictureBoxSizeMode.Zoom
-
-            PicLogo.Visible = True
-            If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Last.FM Album Art search completed successfully!"), "ATTRACT LFM ALBUM ART")
-            Album_Updating = False
-
+            Show_LFM_Album_Art(ImagX)
         Else
             'no Last.FM album found!  Do regular search just for kicks
             Get_Album_Art()
         End If
 
+    End Sub
+
+    Private Sub Show_LFM_Album_Art(ByVal ImagX As Image)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Image)(AddressOf Show_LFM_Album_Art), ImagX)
+            Return
+        End If
+
+        PicLogo.Width = 250
+        PicLogo.Height = 250
+
+        PicLogo.Image = ImagX
+        PicLogo.SizeMode = PictureBoxSizeMode.Zoom
+
+        PicLogo.Visible = True
+        If CydaLor.Logger.Setup.Debug_Mode = True Then log.Log_Data(("Last.FM Album Art search completed successfully!"), "ATTRACT LFM ALBUM ART")
+        Album_Updating = False
     End Sub
 End Class
