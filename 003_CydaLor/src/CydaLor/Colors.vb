@@ -293,6 +293,10 @@ Public Class Colors
                 Return System.Drawing.Color.YellowGreen
         End Select
     End Function
+    ' One Random, seeded once, serves every call, so calls made very close together still draw
+    ' different numbers.
+    Private Shared ReadOnly generator As New System.Random
+
     ''' <summary>
     ''' Returns a random named colour. No_White and No_Black exclude White and Black by redrawing
     ''' until the number differs. With both flags False, the first draw is kept.
@@ -300,33 +304,30 @@ Public Class Colors
     Public Function Get_Random_Color(Optional ByVal No_White As Boolean = False, Optional ByVal No_Black As Boolean = False) As System.Drawing.Color
 
         Dim num As Integer
-        ' Each call creates a new Random seeded from the system clock, so calls made very close
-        ' together can return the same colour.
-        Dim generator As New System.Random
-        ' The upper bound of Next is exclusive, so num lies in 0 to 137.
-        num = generator.Next(0, 138)
+        ' The upper bound of Next is exclusive, so num lies in 0 to 138.
+        num = generator.Next(0, 139)
 
         ' Just in Case
         If No_White = True Or No_Black = True Then
 
             ' 7 is Black and 135 is White, counting from Alice_Blue = 0. Each loop stops at the
-            ' first value that is not excluded. At most two of the 138 drawable values are
+            ' first value that is not excluded. At most two of the 139 drawable values are
             ' excluded, so a redraw is rarely needed more than once.
             If No_White = True And No_Black = True Then
                 ' With both flags set, redraw until num is neither Black nor White.
                 Do Until Not num = 7 And Not num = 135
-                    num = generator.Next(0, 138)
+                    num = generator.Next(0, 139)
                 Loop
             ElseIf No_White = True And No_Black = False Then
                 ' Only No_White is set, so only 135 is redrawn.
                 Do Until Not num = 135
-                    num = generator.Next(0, 138)
+                    num = generator.Next(0, 139)
                 Loop
             ElseIf No_White = False Or No_Black = True Then
                 ' This branch is reached only when No_Black alone is True, because the outer If
                 ' and the two branches above rule out every other combination.
                 Do Until Not num = 7
-                    num = generator.Next(0, 138)
+                    num = generator.Next(0, 139)
                 Loop
             End If
 
@@ -484,10 +485,9 @@ Public Class Colors
         cb.Items.Add("White Smoke")
         cb.Items.Add("Yellow")
         cb.Items.Add("Yellow Green")
-        ' Setting Sorted after the adds orders the list by text and keeps later Add calls sorted
-        ' as well. Item positions then follow text order, not the order of the Add calls. For
-        ' example, "Dark Green" ends up before "Dark Grey" although it was added after it.
-        cb.Sorted = True
+        ' Sorted is left off so item positions follow the order of the Add calls, which matches
+        ' the Color_Names values that Get_ComboBox_Color expects.
+        cb.Sorted = False
         Return cb
 
     End Function
