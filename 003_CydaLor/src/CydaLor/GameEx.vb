@@ -232,7 +232,7 @@ Namespace CydaLor
                             dt.Rows(tmpInt).Item("ManualPath") = inf.GetKeyValue("EMULATOR_" & j, "ManualPath")
                             'extended data
                             dt.Rows(tmpInt).Item("CustomBG") = inf.GetKeyValue("EMULATOR_" & j, "CustomBackground")
-                            dt.Rows(tmpInt).Item("RemoveBrackets") = inf.GetKeyValue("EMULATOR_" & j, "RemoveBackground")
+                            dt.Rows(tmpInt).Item("RemoveBrackets") = inf.GetKeyValue("EMULATOR_" & j, "RemoveBrackets")
                             dt.Rows(tmpInt).Item("PlayInScreenSaver") = inf.GetKeyValue("EMULATOR_" & j, "PlayInScreenSaver")
                             dt.Rows(tmpInt).Item("MapFile") = inf.GetKeyValue("EMULATOR_" & j, "MapFile")
                             dt.Rows(tmpInt).Item("ShowMostPlayed") = inf.GetKeyValue("EMULATOR_" & j, "ShowMostPlayed")
@@ -916,7 +916,7 @@ Namespace CydaLor
             Public Shared ReadOnly Property Language(ByVal INI_Name As String) As String
                 Get
                     If IsInstalled = True Then
-                        If i_Language Is Nothing Then
+                        If i_Language Is Nothing OrElse Not String.Equals(Path.GetFileNameWithoutExtension(i_Language), INI_Name, StringComparison.OrdinalIgnoreCase) Then
                             ' The name is used as given, with ".ini" appended. For example,
                             ' "French" gives CONFIG\LANGUAGES\French.ini.
                             Dim sPath As String = Path.Combine(GameEx_Install_Path & "\CONFIG" & "\LANGUAGES", INI_Name & ".ini")
@@ -1014,10 +1014,10 @@ Namespace CydaLor
                 Public Shared Sub Fix_Times_Played()
                     If Main_DS Is Nothing Then Build_Data_Set()
 
-                    ' A database with no rows leaves the play counts untouched. This check needs
-                    ' Main_DS to be set, and Build_Data_Set leaves it Nothing when no database
-                    ' file is found.
-                    If Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
+                    ' A database with no rows leaves the play counts untouched. Build_Data_Set
+                    ' leaves Main_DS Nothing when no database file is found, and that case
+                    ' leaves them untouched as well.
+                    If Main_DS Is Nothing OrElse Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
 
                     ' Emulator number 0 is MAME. Its rows store the ROM name with no extension, so
                     ' they are matched on ROM_Name. Every other emulator is matched on
@@ -1128,7 +1128,7 @@ Namespace CydaLor
 
                 Private Shared Sub Get_Favorite_Data()
                     'Should only connect to the games db once.
-                    If Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
+                    If Main_DS Is Nothing OrElse Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
 
                     If Game.Info.Emulator_Number = 0 Then
                         For Each dr As DataRow In Main_DS.Tables("Emulator_Data").Rows
@@ -1158,7 +1158,7 @@ Namespace CydaLor
 
                 Private Shared Sub Get_Played_Data()
                     'Should only connect to the games db once.
-                    If Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
+                    If Main_DS Is Nothing OrElse Main_DS.Tables("Emulator_Data").Rows.Count = 0 Then Exit Sub
 
                     If Game.Info.Emulator_Number = 0 Then
                         For Each dr As DataRow In Main_DS.Tables("Emulator_Data").Rows
@@ -1645,7 +1645,7 @@ Namespace CydaLor
                     ss = inf.GetKeyValue("Text", "HTMLPleaseWait")
                     If ss <> String.Empty Then Language.Text.HTML_Please_Wait = ss
                     ss = inf.GetKeyValue("Text", "IsUpdatingList")
-                    If ss <> String.Empty Then Language.Text.Updating_List = ss
+                    If ss <> String.Empty Then Language.Text.MAME_Update_List = ss
                     ss = inf.GetKeyValue("Text", "JukeList")
                     If ss <> String.Empty Then Language.Text.Jukebox_List = ss
                     ss = inf.GetKeyValue("Text", "JukeStart")
