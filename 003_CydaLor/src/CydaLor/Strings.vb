@@ -55,7 +55,7 @@ Public Class Strings
         Input_String = Regex.Replace(Input_String, Pattern, "")
         Pattern = "\<([^>]*)\>"
         Input_String = Regex.Replace(Input_String, Pattern, "")
-        Input_String = Input_String.Replace("  ", " ")
+        Input_String = Regex.Replace(Input_String, " {2,}", " ")
         Input_String = Input_String.Trim()
         Return Input_String
     End Function
@@ -110,7 +110,7 @@ Public Class Strings
         If Replace_Values.Length = Find_Values.Length Then
             Value_Count = 0
             For Each Value As String In Find_Values
-                If Search_String.Contains(Value) Then
+                If Value.Length > 0 AndAlso Search_String.Contains(Value) Then
                     Search_String = Search_String.Replace(Value, Replace_Values(Value_Count))
                     ' This is a single pass, so a run of four spaces becomes two, not one.
                     Search_String = Search_String.Replace("  ", " ")
@@ -119,7 +119,7 @@ Public Class Strings
             Next
         Else
             For Each Value As String In Find_Values
-                If Search_String.Contains(Value) Then
+                If Value.Length > 0 AndAlso Search_String.Contains(Value) Then
                     Search_String = Search_String.Replace(Value, Replace_Values(0))
                     Search_String = Search_String.Replace("  ", " ")
                 End If
