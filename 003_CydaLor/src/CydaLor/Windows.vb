@@ -34,14 +34,16 @@ Namespace CydaLor
 
         Public Function Check_For_Process(ByVal Process_Name As String) As Boolean
             Dim l_process As Process() = Process.GetProcessesByName(Process_Name)
+            Dim Found As Boolean = False
 
             For Each p As Process In l_process
-                If p.HandleCount > 0 Then
-                    Return True
+                If Not Found AndAlso p.HandleCount > 0 Then
+                    Found = True
                 End If
+                p.Dispose()
             Next
 
-            Return False
+            Return Found
         End Function
 
         Public Function Kill_Process(ByVal Process_Path As String) As Boolean
@@ -66,13 +68,10 @@ Namespace CydaLor
             For Each Proc In Processes
                 ' And Kill Them
                 Proc.Kill()
-
-                ' Return Success, Even If More Than One Instance Is Running
-                Return True
             Next
 
-            ' Return False
-            Return False
+            ' Return Success If Any Instance Was Running
+            Return Processes.Length > 0
         End Function
 
         Public Function Start_Process(ByVal Process_File As Process) As Boolean
