@@ -33,6 +33,7 @@ Public Class Dialog
     Private WithEvents Show_Timer As New System.Windows.Forms.Timer
     Private WithEvents Scroll_Timer As New System.Windows.Forms.Timer
     Private Show_Ticks As Integer = 0
+    Private Show_Seconds As Integer = 0
     ''' <summary>
     ''' Pause before each scroll pass: 20 ticks of the 175 ms Scroll_Timer, about 3.5 seconds.
     ''' </summary>
@@ -101,8 +102,8 @@ Public Class Dialog
 
 
 #Region "INITIALIZE SETTINGS"
-        ' Show_Elapsed_Handler reads this Shared value on every tick, so any Dialog still open
-        ' picks up the new time too.
+        ' This Shared value is set for every Dialog; Show_Elapsed_Handler uses this instance's own
+        ' copy in Show_Seconds.
         Settings.Display_Seconds = Show_Time
 #End Region
 
@@ -118,16 +119,17 @@ Public Class Dialog
         'SET_SCREEN VAULE FROM VISUALIZER
         If _Scr = 0 Then
             ' Zero means not set, so screen 0 can never be chosen through Screen_Number. The
-            ' resulting index must exist in Screen.AllScreens or the lookup below throws.
+            ' lookup below falls back to the last screen when the index is past it.
             _Scr = Settings.Default_Screen
         End If
 #End Region
 
         'SET DIAPLY SECONDS TO SHOW
         Settings.Display_Seconds = Show_Time
+        Show_Seconds = Show_Time
 
         'SET BOUNDS / POSITION / 
-        Dim Control_Screen As Screen = Screen.AllScreens(_Scr)
+        Dim Control_Screen As Screen = Screen.AllScreens(Math.Min(_Scr, Screen.AllScreens.Length - 1))
         Me.StartPosition = FormStartPosition.Manual
         ' Starts fully transparent; Fade_In_Form raises the opacity once the form is shown.
         Me.Opacity = 0
@@ -309,7 +311,7 @@ Public Class Dialog
         Dim fd As Double = 0.05
 
         Do
-            Me.Opacity = fd
+            Set_Opacity(fd)
             Thread.Sleep(50)
             fd += 0.05
         Loop Until fd > 0.9
@@ -322,9 +324,9 @@ Public Class Dialog
 
         Show_Ticks += 1
 
-        ' This is an equality test, so a Display_Seconds of 0 or less never matches and the banner
+        ' This is an equality test, so a Show_Seconds of 0 or less never matches and the banner
         ' stays open. With 15, the fade-out begins about 15 seconds after Load.
-        If Show_Ticks = Settings.Display_Seconds Then
+        If Show_Ticks = Show_Seconds Then
             ' Stopped first so no second closer thread can start.
             Me.Show_Timer.Stop()
             Dim Closer As New Thread(AddressOf Close_Dialog)
@@ -458,13 +460,21 @@ Public Class Dialog
         Dim fd As Double = 0.85
 
         Do
-            Me.Opacity = fd
+            Set_Opacity(fd)
             Thread.Sleep(50)
             fd -= 0.05
         Loop Until fd < 0.05
 
         ' Closing raises FormClosing, which stops both timers.
-        Me.Close()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
+    End Sub
+
+    Private Sub Set_Opacity(ByVal value As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), value)
+        Else
+            Me.Opacity = value
+        End If
     End Sub
 
 End Class
