@@ -6,6 +6,7 @@ Imports System.Reflection.Assembly
 Module Fonts
 
     Private cm_emu As PrivateFontCollection = Nothing
+    Private cm_emu_Memory As IntPtr = IntPtr.Zero
 
     ' *****************************************
     ' Retrieves The Emulogic Font
@@ -24,12 +25,16 @@ Module Fonts
     ' Measures The Dimensions Of A String With The Emulogic Font
     ' *****************************************
     Public Function Measure_EmuLogic(ByVal Text_Using As String, ByVal Font_Size As Integer, ByVal Font_Style As System.Drawing.FontStyle) As SizeF
-        Dim G As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim B As New Bitmap(1, 1)
+        Dim G As Graphics = Graphics.FromImage(B)
         Dim MSZ As New SizeF
 
         ' Measure The String With The Specified Font
-        MSZ = G.MeasureString(Text_Using, EmuLogic(Font_Size, Font_Style))
+        Dim F As System.Drawing.Font = EmuLogic(Font_Size, Font_Style)
+        MSZ = G.MeasureString(Text_Using, F)
+        F.Dispose()
         G.Dispose()
+        B.Dispose()
 
         ' Return The Size
         Return MSZ
@@ -48,8 +53,8 @@ Module Fonts
             Marshal.Copy(My.Resources.Font_01, 0, Font_Memory, My.Resources.Font_01.Length)
             ' Add The Font To The Collection
             cm_emu.AddMemoryFont(Font_Memory, My.Resources.Font_01.Length)
-            ' Free The Memory
-            Marshal.FreeCoTaskMem(Font_Memory)
+            ' Keep The Memory For As Long As The Collection Uses It
+            cm_emu_Memory = Font_Memory
         Catch ex As Exception : End Try
     End Sub
 
