@@ -263,6 +263,7 @@ Public Class Config
         Dim result As DialogResult
         Dim theme_setup_form As New Theme_Setup
         result = theme_setup_form.ShowDialog
+        theme_setup_form.Dispose()
 
         ' Only on OK is the shared Theme_XML_Path written to the settings and saved. Cancel leaves
         ' the stored theme unchanged.
@@ -279,6 +280,7 @@ Public Class Config
             xml.Save()
             Dim cpanel_form As New CP_Config(Emu_List)
             cpanel_form.ShowDialog()
+            cpanel_form.Dispose()
             xml.Load(Path.Combine(Application.StartupPath, "PLUGINS\Game Info\Settings.xml"))
         End If
     End Sub
