@@ -399,7 +399,7 @@ Public Class Plugin
         End If
 
         'If you aren't playing a game and GameEx actually opens the juke box, load your own form!
-        If ((Not Jukebox.Settings.Disable_Juke And Not Game_Start) Or Not Attract_On) AndAlso (juke Is Nothing And Not CydaLor.GameEx.Jukebox.Song = Nothing) Then
+        If (Not Jukebox.Settings.Disable_Juke And Not Game_Start) AndAlso (juke Is Nothing And Not CydaLor.GameEx.Jukebox.Song = Nothing) Then
             ' Other pop-ups are closed first so the jukebox is the only dialog on screen.
             Check_And_Close_Forms()
 
@@ -609,7 +609,8 @@ Public Class Plugin
                 Visualizer.Timers.Total_Time_Played = xml.Read_Time(Game_Info.EmulatorNumber.ToString(), Game_Info.ROMName)
                 Visualizer.Timers.Last_Played_Date = xml.Read_Last_Played(Game_Info.EmulatorNumber.ToString(), Game_Info.ROMName)
 
-                Visualizer.Settings.CP_Path = xml.Read_CP_Path(Game_Info.EmulatorNumber.ToString())
+                CP_Path = xml.Read_CP_Path(Game_Info.EmulatorNumber.ToString())
+                If Not CP_Path = Nothing And Directory.Exists(CP_Path) Then Visualizer.Settings.CP_Path = CP_Path Else Visualizer.Settings.CP_Path = Nothing
                 Visualizer.Settings.Default_Screen = xml.Read_Emu_Screen(Game_Info.EmulatorNumber.ToString())
 
                 vis = New Visualizer
@@ -1292,6 +1293,7 @@ Public Class Plugin
 
                 ' Emulator sections are probed from 1 to 255 by start page name. The first match
                 ' wins.
+                CydaLor.GameEx.Emulator.Info.Emulator_Number = 0
                 For Num = 1 To 255
                     CurPageName = Gex_INI.GetKeyValue("Emulator_" + Num.ToString, "STARTPAGENAME")
 
@@ -1514,6 +1516,9 @@ Public Class Plugin
                 log.Log_Error("Could not find CydaLor! Exiting updater!")
                 Return
             End Try
+        Else
+            log.Log_Data("Update check complete!")
+            Return
         End If
 
         If CydaLor.Logger.Setup.Debug_Mode Then log.Log_Data("Sleeping...", "VER CHECK")
@@ -1527,9 +1532,14 @@ Public Class Plugin
         Dim Up_Settings As New XmlReaderSettings()
         ' DTDs in the downloaded list are ignored rather than processed.
         Up_Settings.DtdProcessing = DtdProcessing.Ignore
-        Using Up_Reader As XmlReader = XmlReader.Create("http://updates.example/downloads/plugins/plugin_list.xml", Up_Settings)
-            Up_Doc.Load(Up_Reader)
-        End Using
+        Try
+            Using Up_Reader As XmlReader = XmlReader.Create("http://updates.example/downloads/plugins/plugin_list.xml", Up_Settings)
+                Up_Doc.Load(Up_Reader)
+            End Using
+        Catch ex As Exception
+            log.Log_Error("Could not load the update list! Exiting updater!")
+            Return
+        End Try
 
         If CydaLor.Logger.Setup.Debug_Mode Then
             log.Log_Data("XML loaded!", "VER CHECK")
@@ -1559,7 +1569,7 @@ Public Class Plugin
                             Case "changelog"
                                 ' Underscores in the release attribute become slashes. Example:
                                 ' "a_b_c" is stored as "a/b/c".
-                                If Child.Attributes("release").Specified Then Updater_Info.Release_Date = Child.Attributes("release").Value.Replace("_", "/")
+                                If Child.Attributes("release") IsNot Nothing AndAlso Child.Attributes("release").Specified Then Updater_Info.Release_Date = Child.Attributes("release").Value.Replace("_", "/")
                                 Updater_Info.ChangeLog = Child.InnerText
                         End Select
                     Next
@@ -1570,8 +1580,8 @@ Public Class Plugin
 
         Up_Doc = Nothing
 
-        ' The check runs only when the versions differ as text and the current version has no "b".
-        If Not Updater_Info.Available_Version = "1.2.1" And Not "1.2.1".Contains("b") Then
+        ' The check runs only when a version was found, the versions differ as text and the current version has no "b".
+        If Not Updater_Info.Available_Version = Nothing And Not Updater_Info.Available_Version = "1.2.1" And Not "1.2.1".Contains("b") Then
             Try
                 ' Versions are compared as whole numbers after removing dots and "b". Example:
                 ' "1.3.0" gives 130, which beats the current 121. A string that cannot convert
