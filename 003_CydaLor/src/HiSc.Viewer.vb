@@ -60,11 +60,12 @@ Public Class HiScoreDisplay
         AddHandler Show_Timer.Elapsed, AddressOf Show_Elapsed_Handler
         AddHandler Keys_Timer.Elapsed, AddressOf Keys_Timer_Handler
         AddHandler Scroll_Timer.Elapsed, AddressOf Scroll_Timer_Handler
+        Scroll_Timer.SynchronizingObject = Me
 
         If Logger.Setup.Debug_Mode Then log.Log_Data("Setting up viewer...", "HiSCORE DISPLAY")
-        ' AllScreens is zero-based, so the default of 1 is the second screen. _Screen must be
-        ' below the number of attached screens.
-        Dim doScreen As Screen = Screen.AllScreens(_Screen)
+        ' AllScreens is zero-based, so the default of 1 is the second screen. An index past the
+        ' last attached screen falls back to the last one.
+        Dim doScreen As Screen = Screen.AllScreens(Math.Min(_Screen, Screen.AllScreens.Length - 1))
         ' Measured before the resize below, so it uses the designer width. Example: a 1920-wide
         ' screen at X=1920 with a 637-wide form gives 1920 + CInt(960 − 318.5) = 2562.
         Dim doLocX As Integer = (doScreen.Bounds.X + CInt((doScreen.Bounds.Width / 2) - (Me.Bounds.Width / 2)))
@@ -331,7 +332,7 @@ Public Class HiScoreDisplay
         ' Show_Timer fires every 1000 ms, so View_Timer counts seconds. The default of 15 starts
         ' the fade-out after 15 ticks.
         View_Timer_Tick += 1
-        If View_Timer_Tick = View_Timer Then
+        If View_Timer_Tick >= View_Timer AndAlso Not Fading Then
             View_Timer_Tick = 0
             ' All timers stop before the fade-out thread starts. This keeps Shift+Tab and further
             ' ticks from starting a second fade during closing.
@@ -393,7 +394,7 @@ Public Class HiScoreDisplay
         ' Steps of 0.05 every 50 ms take about 0.9 s. The loop stops once past 0.9, so the form
         ' never reaches full opacity.
         Do Until Fade_Count > 0.9
-            Me.Opacity = Fade_Count
+            Set_Opacity(Fade_Count)
             Thread.Sleep(50)
             Fade_Count += 0.05
         Loop
@@ -406,23 +407,23 @@ Public Class HiScoreDisplay
         Dim Fade_Count As Double = 0.85
         ' Goes from 0.85 down to about 0.05 in steps of 50 ms, about 0.85 s.
         Do Until Fade_Count < 0.05
-            Me.Opacity = Fade_Count
+            Set_Opacity(Fade_Count)
             Thread.Sleep(50)
             Fade_Count -= 0.05
         Loop
         Fading = False
         ' Close is called only after the fade, even if the form is hidden at that moment.
-        Me.Close()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub Fade_In_Form_Hide()
         Fading = True
         ' Opacity is set before Show so the form reappears faint instead of at its last value.
-        Me.Opacity = 0.05
-        Me.Show()
+        Set_Opacity(0.05)
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Show))
         Dim Fade_Count As Double = 0.05
         Do Until Fade_Count > 0.9
-            Me.Opacity = Fade_Count
+            Set_Opacity(Fade_Count)
             Thread.Sleep(50)
             Fade_Count += 0.05
         Loop
@@ -434,14 +435,22 @@ Public Class HiScoreDisplay
         Fading = True
         Dim Fade_Count As Double = 0.85
         Do Until Fade_Count < 0.05
-            Me.Opacity = Fade_Count
+            Set_Opacity(Fade_Count)
             Thread.Sleep(50)
             Fade_Count -= 0.05
         Loop
         Fading = False
         ' The form stays alive when hidden. Show_Timer keeps counting, so it still closes itself
         ' on schedule.
-        Me.Hide()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Hide))
+    End Sub
+
+    Private Sub Set_Opacity(ByVal Value As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
+        Else
+            Me.Opacity = Value
+        End If
     End Sub
 
 End Class
