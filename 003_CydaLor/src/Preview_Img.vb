@@ -42,9 +42,9 @@ Public Class Preview_Img
 
         Dim Preview_Screen_Settings As Screen
 
-        ' Preview_Screen must be a valid index into Screen.AllScreens; an out-of-range value
-        ' throws here, outside the colour Try block.
-        Preview_Screen_Settings = Screen.AllScreens(Preview_Screen)
+        ' Preview_Screen is an index into Screen.AllScreens; one past the last screen falls back
+        ' to the last one.
+        Preview_Screen_Settings = Screen.AllScreens(Math.Min(Preview_Screen, Screen.AllScreens.Length - 1))
 
         ' Starts fully transparent so the banner appears only through Fade_In_Form.
         Me.Opacity = 0
@@ -126,8 +126,9 @@ Public Class Preview_Img
     End Sub
 
     Private Sub Form_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyClass.Paint
-        Dim myPen As Pen = New Pen(Drawing.Color.CadetBlue, 4)
-        e.Graphics.DrawRectangle(myPen, Location.X, Location.Y, Me.Width, Me.Height)
+        Using myPen As Pen = New Pen(Drawing.Color.CadetBlue, 4)
+            e.Graphics.DrawRectangle(myPen, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
 
@@ -204,7 +205,7 @@ Public Class Preview_Img
         Dim StepX As Double = 0.05
         ' About 18 steps of 50 ms, ending near 0.9 opacity rather than fully opaque.
         While StepX <= 0.9
-            Me.Opacity = StepX
+            Set_Opacity(StepX)
             System.Threading.Thread.Sleep(50)
             StepX += 0.05
         End While
@@ -214,11 +215,19 @@ Public Class Preview_Img
         ' Starts just below the fade-in peak. The form closes only after the last step.
         Dim StepX As Double = 0.85
         While StepX >= 0.05
-            Me.Opacity = StepX
+            Set_Opacity(StepX)
             System.Threading.Thread.Sleep(50)
             StepX += -0.05
         End While
-        Me.Close()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
+    End Sub
+
+    Private Sub Set_Opacity(ByVal Value As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
+        Else
+            Me.Opacity = Value
+        End If
     End Sub
 
     Private Sub Timer_Scroll_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Scroll.Tick
