@@ -12,6 +12,7 @@ Public Class Theme_Setup
         ' The label has no border of its own, so one is drawn on the form at the label's bounds. A
         ' 2-pixel pen is centred on that edge, so about half of the line falls inside the label.
         e.Graphics.DrawRectangle(myPen, Label_Desc.Location.X, Label_Desc.Location.Y, Label_Desc.Width, Label_Desc.Height)
+        myPen.Dispose()
 
     End Sub
 #End Region
@@ -126,14 +127,19 @@ Public Class Theme_Setup
                 Dim docXML As New XmlDocument
                 ' With no resolver, external DTDs and entities are not fetched while loading.
                 docXML.XmlResolver = Nothing
-                ' A malformed file throws here, and this method does not catch it.
-                docXML.Load(xmlPath)
+                ' A malformed file throws here and is skipped.
+                Try
+                    docXML.Load(xmlPath)
+                Catch ex As XmlException
+                    Continue For
+                End Try
                 Dim docRoot As XmlElement = docXML.DocumentElement
                 nodeName = "theme"
                 ' XPath names are case-sensitive, so the element must be "theme" exactly. Its
                 ' child elements are matched case-insensitively below.
                 Dim xmlNode As XmlNode = docRoot.SelectSingleNode(nodeName)
                 'Get Node data
+                If xmlNode Is Nothing Then Continue For
 
                 If xmlNode IsNot Nothing Then
                     dt.Rows.Add()
