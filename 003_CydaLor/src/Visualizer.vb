@@ -24,8 +24,8 @@ Public Class Visualizer
     'Setup Class
     Public Class Settings
         ''' <summary>
-        ''' Zero-based index into Screen.AllScreens, read by the constructor. It must be below the
-        ''' screen count or construction throws. 1 is the second screen.
+        ''' Zero-based index into Screen.AllScreens, read by the constructor. An index past the last
+        ''' screen gives the last one. 1 is the second screen.
         ''' </summary>
         Public Shared Default_Screen As Integer = 1
         ''' <summary>
@@ -188,8 +188,8 @@ Public Class Visualizer
         'Cool Colors Bro!
         Me.BackColor = Color.Black
 
-        'Set Screen
-        Dim scr = Screen.AllScreens(Settings.Default_Screen)
+        'Set Screen, the last one when the index is past it
+        Dim scr = Screen.AllScreens(Math.Min(Settings.Default_Screen, Screen.AllScreens.Length - 1))
 
         'Set Screen Position
         Me.Opacity = 0
@@ -497,6 +497,8 @@ Public Class Visualizer
             End Try
             game_ctrls = Nothing
         End If
+        ' The next game's viewer can show its own control panel.
+        CP_Showing = False
 
     End Sub
 
@@ -715,6 +717,7 @@ Public Class Visualizer
 
         ' The modes alternate. Mode 0 shows the snapshot with last-run and bio, and mode 1 shows
         ' the title image with developer, category or players.
+        Dim old As Image = Picture_Snap.Image
         Select Case Label_Mode
             Case 0
                 Label_Mode = 1
@@ -725,6 +728,7 @@ Public Class Visualizer
                 Picture_Snap.Image = Get_Title_Image()
                 Build_Info_Label()
         End Select
+        If old IsNot Nothing AndAlso old IsNot Picture_Snap.Image AndAlso old IsNot Themes.Images.Game_No_Image Then old.Dispose()
 
     End Sub
 
@@ -768,6 +772,7 @@ Public Class Visualizer
             'Clear Info Fields 1
             LabelTitleInfo1.Text = " "
             LabelInfo1.Text = " "
+            Info1_Scroll = False
 
         End If
 
@@ -999,6 +1004,10 @@ Public Class Visualizer
                         Info2_Scroll = False
                     End If
 
+                Else
+                    LabelTitleInfo2.Text = " "
+                    LabelInfo2.Text = " "
+                    Info2_Scroll = False
                 End If
             ElseIf LabelTitleInfo1.Text = Custom_Labels.Game.Category & ":" Then
                 LabelTitleInfo2.Text = Custom_Labels.Game.Players & ":"
@@ -1027,10 +1036,12 @@ Public Class Visualizer
             Else
                 LabelTitleInfo2.Text = " "
                 LabelInfo2.Text = " "
+                Info2_Scroll = False
             End If
         Else
             LabelTitleInfo2.Text = " "
             LabelInfo2.Text = " "
+            Info2_Scroll = False
         End If
 
     End Sub
@@ -1174,13 +1185,13 @@ Public Class Visualizer
     Private Sub Fade_In_KeyPress()
 
         'Restore Forms
-        Me.Show()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Show))
 
         'Set Fade
         For y = 0.05 To 0.9 Step 0.05
 
             'Set Opacity
-            Me.Opacity = y
+            Set_Opacity(y)
 
             'Wait
             Thread.Sleep(30)
@@ -1191,7 +1202,7 @@ Public Class Visualizer
         If CP_Showing Then
             Try
                 ' The controls window is restored only after the strip has finished fading in.
-                game_ctrls.Show()
+                Me.BeginInvoke(New MethodInvoker(AddressOf game_ctrls.Show))
             Catch ex As Exception
             End Try
         End If
@@ -1208,7 +1219,7 @@ Public Class Visualizer
         If CP_Showing Then
             ' The controls window is hidden first so it leaves the screen together with the strip.
             Try
-                game_ctrls.Hide()
+                Me.BeginInvoke(New MethodInvoker(AddressOf game_ctrls.Hide))
             Catch ex As Exception
             End Try
         End If
@@ -1217,7 +1228,7 @@ Public Class Visualizer
         For y = 0.85 To 0.05 Step -0.05
 
             'Set Opacity
-            Me.Opacity = y
+            Set_Opacity(y)
 
             'Wait
             Thread.Sleep(30)
@@ -1225,7 +1236,7 @@ Public Class Visualizer
         Next
 
         'Minimize / Hide From View
-        Me.Hide()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Hide))
 
         'We are done FADING
         Fading = False
@@ -1243,7 +1254,7 @@ Public Class Visualizer
         For y = 0.05 To 0.9 Step 0.05
 
             'Set Opacity
-            Me.Opacity = y
+            Set_Opacity(y)
 
             'Wait
             Thread.Sleep(50)
@@ -1266,6 +1277,15 @@ Public Class Visualizer
 
         Next
 
+    End Sub
+
+    'Set Opacity on the UI Thread
+    Private Sub Set_Opacity(ByVal o As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), o)
+        Else
+            Me.Opacity = o
+        End If
     End Sub
 
 #End Region
@@ -1352,6 +1372,7 @@ Public Class Visualizer
 
         'Always On?
         If bool Then
+            CP_Showing = True
             Show_CP(True)
         End If
 
