@@ -160,7 +160,8 @@ Public Class Configuration
         ' FORM DESIGN COMPLETE //
         wait_fm = New Wait("Loading...")
         wait_fm.Show()
-        ' Load_Plugin runs on its own thread and closes the wait form when it finishes.
+        ' Load_Plugin is started from its own thread, runs its work on the UI thread and closes
+        ' the wait form when it finishes.
         NewThread = New Threading.Thread(AddressOf Load_Plugin)
         NewThread.Start()
 
@@ -188,6 +189,10 @@ Public Class Configuration
 
     ' PRELOAD CLASSES //
     Private Sub Load_Plugin()
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf Load_Plugin))
+            Exit Sub
+        End If
 
         'LOADING THEME BOX //
         Picture_Icon.Image = My.Resources.loading
@@ -242,6 +247,7 @@ Public Class Configuration
                     a.ShowDialog()
                     If wait_fm IsNot Nothing Then wait_fm.Close()
                     Me.Close()
+                    Exit Sub
                 End Try
             Else
                 ' NO UPDATE WANTED... LOAD XML ANYWAY //
@@ -456,6 +462,7 @@ Public Class Configuration
         End If
 
         ' INITIALIZE NEW THREAD TO WORK IN BACKGROUND //
+        Button_Search.Enabled = False
         wait_fm = New Wait("Searching...")
         wait_fm.Show()
         Dim SearchThread As New Thread(AddressOf Searching)
@@ -464,6 +471,10 @@ Public Class Configuration
 
     ' SEARCH MECHANISM //
     Private Sub Searching()
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf Searching))
+            Exit Sub
+        End If
         log.Log_Data("Searching...")
 
         ' SET LABELS //
@@ -714,10 +725,14 @@ Public Class Configuration
         log.Log_Data("Looking for images...")
 
         ' IMAGES //
+        Dim old_game As Image = Picture_Game.Image
+        Dim old_icon As Image = Picture_Icon.Image
         Picture_Game.Image = Get_Cabinet_Image(index)
         ' Get_Cabinet_Image, called just above, has set Label_Image_Type to CABINET. The forward
         ' click below depends on that label text.
         Picture_Icon.Image = Get_Game_Icon(index)
+        If old_game IsNot Nothing Then old_game.Dispose()
+        If old_icon IsNot Nothing Then old_icon.Dispose()
 
         ' PerformClick only raises Click on an enabled button, and Button_Image_Forward was
         ' enabled above. It moves from CABINET to SNAP, so after a selection the box ends up
@@ -736,6 +751,7 @@ Public Class Configuration
     ' APPLY GLOBAL SWITCHES AND SAVE //
     Private Sub Button_Global_Apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Global_Apply.Click
         Dim index As Integer = Combo_Game_List.SelectedIndex
+        If index < 0 Then Exit Sub
 
         ' WRITE GLOBAL SWITCHES TO SETTINGS //
         log.Log_Data("Writing global switches to settings...")
@@ -1001,9 +1017,9 @@ Public Class Configuration
             For i As Integer = 0 To Switch_Table.Rows.Count - 1
                 Combo_SwitchName.Items.Add(Switch_Table.Rows(i).Item("Name"))
             Next
-            ' Count - 1 > 0 means two or more items. With exactly one switch the box stays
-            ' disabled and nothing is selected.
-            If (Combo_SwitchName.Items.Count - 1) > 0 Then
+            ' Count > 0 means one or more items. With no switches the box stays disabled and
+            ' nothing is selected.
+            If Combo_SwitchName.Items.Count > 0 Then
                 Combo_SwitchName.Enabled = True
                 Label_SwitchName.Visible = True
                 Combo_SwitchName.SelectedIndex = 0
@@ -1063,7 +1079,7 @@ Public Class Configuration
         Dim switch_key As Integer
 
         ' CHECK FOR VALUE //
-        If (Text_Value.Enabled = True And Text_Value.Text = "[VALUE]") = True Then
+        If (Text_Value.Enabled = True And (Text_Value.Text = "[VALUE]" Or Text_Value.Text = "")) = True Then
             MsgBox("You must enter a value for this command-line!", MsgBoxStyle.OkOnly, "MAME Commander: Arg Error")
             log.Log_Error("No switch value entered!", "Add Switch (Game)")
             Text_Value.Focus()
@@ -1095,7 +1111,7 @@ Public Class Configuration
         Dim switch_key As Integer
 
         ' CHECK FOR VALUE //
-        If (Text_Value.Enabled = True And Text_Value.Text = "[VALUE]") = True Then
+        If (Text_Value.Enabled = True And (Text_Value.Text = "[VALUE]" Or Text_Value.Text = "")) = True Then
             MsgBox("You must enter a value for this command-line!", MsgBoxStyle.OkOnly, "MAME Commander: Arg Error")
             log.Log_Error("No switch value entered!", "Add Switch (Global)")
             Text_Value.Focus()
@@ -1162,6 +1178,7 @@ Public Class Configuration
     Private Sub Button_Image_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Image_Back.Click
         ' Back runs the same cycle as the forward button in reverse. Each Get_*_Image call
         ' rewrites the label, which keeps the cycle position in step.
+        Dim old_image As Image = Picture_Game.Image
         Select Case Label_Image_Type.Text.ToLower
             Case "cabinet"
                 Picture_Game.Image = Get_PCB_Image(Combo_Game_List.SelectedIndex)
@@ -1172,6 +1189,7 @@ Public Class Configuration
             Case "pcb"
                 Picture_Game.Image = Get_Title_Image(Combo_Game_List.SelectedIndex)
         End Select
+        If old_image IsNot Nothing AndAlso old_image IsNot Picture_Game.Image Then old_image.Dispose()
 
     End Sub
 
@@ -1181,6 +1199,7 @@ Public Class Configuration
     ''' makes the click do nothing.
     ''' </summary>
     Private Sub Button_Image_Forward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Image_Forward.Click
+        Dim old_image As Image = Picture_Game.Image
         Select Case Label_Image_Type.Text.ToLower
             Case "cabinet"
                 Picture_Game.Image = Get_Snap_Image(Combo_Game_List.SelectedIndex)
@@ -1191,6 +1210,7 @@ Public Class Configuration
             Case "pcb"
                 Picture_Game.Image = Get_Cabinet_Image(Combo_Game_List.SelectedIndex)
         End Select
+        If old_image IsNot Nothing AndAlso old_image IsNot Picture_Game.Image Then old_image.Dispose()
     End Sub
 
     ' MORE INFO //
@@ -1239,10 +1259,14 @@ Public Class Configuration
         ' CHECK ROM AGAINST FILTER LIST //
         If Button_Add_Filter_List.Text = "Remove ROM From Filter List" Then
             ' Whether this click removes or adds is decided only by the button text set in
-            ' SelectedIndexChanged. The literal must match that text exactly.
+            ' SelectedIndexChanged and after each click. The literal must match that text exactly.
             Filter_List.Remove(Search_Table_Sorted.Item(index).Item("romname").ToString)
+            Button_Add_Filter_List.Text = "Add ROM To Filter List"
+            Button_Add_Filter_List.ForeColor = Color.DarkGreen
         Else
             Filter_List.Add(Search_Table_Sorted.Item(index).Item("romname").ToString)
+            Button_Add_Filter_List.Text = "Remove ROM From Filter List"
+            Button_Add_Filter_List.ForeColor = Color.DarkRed
         End If
 
         ' SAVE LIST TO GAMEEX INI //
@@ -1270,8 +1294,12 @@ Public Class Configuration
         ' CHECK ROM AGAINST FILTER LIST //
         If Button_Add_No_Filter_List.Text = "Remove ROM From Do Not Filter List" Then
             Do_Not_Filter_List.Remove(Search_Table_Sorted.Item(index).Item("romname").ToString)
+            Button_Add_No_Filter_List.Text = "Add ROM To Do Not Filter List"
+            Button_Add_No_Filter_List.ForeColor = Color.DarkGreen
         Else
             Do_Not_Filter_List.Add(Search_Table_Sorted.Item(index).Item("romname").ToString)
+            Button_Add_No_Filter_List.Text = "Remove ROM From Do Not Filter List"
+            Button_Add_No_Filter_List.ForeColor = Color.DarkRed
         End If
 
         ' SAVE LIST TO GAMEEX INI //
