@@ -366,6 +366,16 @@ Public Class GameInfo
         Me.Close()
     End Sub
 
+    Private Sub GameInfo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        For Each Box As PictureBox In New PictureBox() {Me.Picture_Marquee, Me.Picture_Title, Me.Picture_Snap, Me.Picture_CP}
+            Dim Shown As Image = Box.Image
+            If Shown IsNot Nothing Then
+                Box.Image = Nothing
+                Shown.Dispose()
+            End If
+        Next
+    End Sub
+
     Private Sub Combo_Dip_Switches_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo_Dip_Switches.SelectedIndexChanged
         Dim Index As Integer = Me.Combo_Dip_Switches.SelectedIndex
         ' This assumes one column is "name" and the rest are value_0 upward. With 4 columns,
