@@ -454,33 +454,34 @@ Public Class Colors
         End Select
     End Function
 
+    ' One Random, seeded once, serves every call, so calls made close together still draw
+    ' different numbers.
+    Private Shared ReadOnly Rnd_Class As New Random()
+
     ''' <summary>
     ''' Picks a color by enum position and redraws while the number is a rejected one. The flags can
     ''' reject White, Black or both.
     ''' </summary>
     Function Get_Random_Color(Optional ByVal No_White As Boolean = False, Optional ByVal No_Black As Boolean = False) As Color
-        ' A new Random per call is seeded from the system clock, so calls made close together can
-        ' return the same color.
-        Dim Rnd_Class As New Random()
-        ' Next excludes its upper bound, so Num is 0 to 137.
-        Dim Num As Integer = Rnd_Class.Next(0, 138)
+        ' Next excludes its upper bound, so Num is 0 to 138.
+        Dim Num As Integer = Rnd_Class.Next(0, 139)
         ' With neither flag set, the first draw is used as it is.
         If No_White = True Or No_Black = True Then
             If No_White = True And No_Black = True Then
-                ' 7 is Black and 135 is White in Color_Names. Each draw has a 136 in 138 chance of
+                ' 7 is Black and 135 is White in Color_Names. Each draw has a 137 in 139 chance of
                 ' passing, so the loop rarely repeats.
                 While (Num = 7) Or (Num = 135)
-                    Num = Rnd_Class.Next(0, 138)
+                    Num = Rnd_Class.Next(0, 139)
                 End While
             ElseIf No_White = True And No_Black = False Then
                 ' Only White (135) is rejected here.
                 While Num = 135
-                    Num = Rnd_Class.Next(0, 138)
+                    Num = Rnd_Class.Next(0, 139)
                 End While
             ElseIf No_White = False Or No_Black = True Then
                 ' Only Black (7) is rejected here.
                 While Num = 7
-                    Num = Rnd_Class.Next(0, 138)
+                    Num = Rnd_Class.Next(0, 139)
                 End While
             End If
         End If
@@ -634,9 +635,9 @@ Public Class Colors
         cb.Items.Add("White Smoke")
         cb.Items.Add("Yellow")
         cb.Items.Add("Yellow Green")
-        ' Setting Sorted after the adds sorts the items already present. From then on, item
-        ' indexes follow alphabetical order, not the order of the Add calls above.
-        cb.Sorted = True
+        ' Sorted is left off so item indexes follow the order of the Add calls above, which is
+        ' the Color_Names order that Get_ComboBox_Color expects.
+        cb.Sorted = False
         Return cb
     End Function
 
