@@ -114,7 +114,7 @@ Public Class GameEx
                 ' Replace runs on the lower-cased copy, so the rest of the path comes back in
                 ' lower case, and every "/data/" in it is replaced, not only the leading one.
                 ' Data_Path itself is inserted in its own case.
-                Working_Path = Path_In.ToLower.Replace("/data/", Paths.Data_Path)
+                Working_Path = Path_In.ToLower.Replace("/data/", Paths.Data_Path + "\")
                 Return Working_Path
             Else
                 Return Path_In
@@ -252,7 +252,7 @@ Public Class GameEx
                             .Rows(Row_Num)("CartPath") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "CartPath")
                             .Rows(Row_Num)("ManualPath") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "ManualPath")
                             .Rows(Row_Num)("CustomBG") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "CustomBackground")
-                            .Rows(Row_Num)("RemoveBrackets") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "RemoveBackground")
+                            .Rows(Row_Num)("RemoveBrackets") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "RemoveBrackets")
                             .Rows(Row_Num)("PlayInScreenSaver") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "PlayInScreenSaver")
                             .Rows(Row_Num)("MapFile") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "MapFile")
                             .Rows(Row_Num)("ShowMostPlayed") = Loaded_Ini.GetKeyValue("EMULATOR_" + Num_As_String, "ShowMostPlayed")
@@ -383,6 +383,7 @@ Public Class GameEx
                     Available_Games_List.Add(List_Entries(0))
                 End If
             End While
+            Game_List_Reader.Close()
             ' ArrayList.Sort uses the default comparer, which compares strings
             ' culture-sensitively, not ordinally.
             Available_Games_List.Sort()
@@ -869,14 +870,13 @@ Public Class GameEx
             End Get
         End Property
         ''' <summary>
-        ''' One shared field holds the language path for every name. After the first name that
-        ''' resolves to a file, every later call returns that cached path whatever INI_Name is
-        ''' passed.
+        ''' One shared field caches the path of the last language that resolved to a file. A call
+        ''' with another name looks that name up again.
         ''' </summary>
         Public Shared ReadOnly Property Language(ByVal INI_Name As String) As String
             Get
                 If IsInstalled Then
-                    If i_Language Is Nothing Then
+                    If i_Language Is Nothing OrElse Not String.Equals(IO.Path.GetFileNameWithoutExtension(i_Language), INI_Name, StringComparison.OrdinalIgnoreCase) Then
                         ' INI_Name is used as given plus ".ini". For example, "French" gives
                         ' CONFIG\LANGUAGES\French.ini under the install path.
                         Dim Ini_Path As String = IO.Path.Combine(GameEx_Install_Path + "\CONFIG\LANGUAGES", INI_Name + ".ini")
@@ -1594,10 +1594,8 @@ Public Class GameEx
                 If Not Temp_String = String.Empty Then Language.Text.Exit_GameEx = Temp_String
                 Temp_String = Loaded_INI.GetKeyValue("Text", "HTMLPleaseWait")
                 If Not Temp_String = String.Empty Then Language.Text.HTML_Please_Wait = Temp_String
-                ' "IsUpdatingList" and the later "UpdatingList" both write Updating_List; when
-                ' both exist, "UpdatingList" wins.
                 Temp_String = Loaded_INI.GetKeyValue("Text", "IsUpdatingList")
-                If Not Temp_String = String.Empty Then Language.Text.Updating_List = Temp_String
+                If Not Temp_String = String.Empty Then Language.Text.MAME_Update_List = Temp_String
                 Temp_String = Loaded_INI.GetKeyValue("Text", "JukeList")
                 If Not Temp_String = String.Empty Then Language.Text.Jukebox_List = Temp_String
                 Temp_String = Loaded_INI.GetKeyValue("Text", "JukeStart")
@@ -1674,7 +1672,6 @@ Public Class GameEx
                 If Not Temp_String = String.Empty Then Language.Text.Start = Temp_String
                 Temp_String = Loaded_INI.GetKeyValue("Text", "UpdateList")
                 If Not Temp_String = String.Empty Then Language.Text.Update_List = Temp_String
-                ' Replaces any value just taken from "IsUpdatingList".
                 Temp_String = Loaded_INI.GetKeyValue("Text", "UpdatingList")
                 If Not Temp_String = String.Empty Then Language.Text.Updating_List = Temp_String
                 Temp_String = Loaded_INI.GetKeyValue("Text", "UpdatingPleaseWait")
