@@ -45,14 +45,14 @@ Public Class Strings
     Public Function Remove_Bracketed_Text(ByVal Input_String As String) As String
         Dim pattern As String = "\(([^)]*)\)"
         Input_String = Regex.Replace(Input_String, pattern, "")
-        pattern = "\[([^)]*)\]"
+        pattern = "\[([^\]]*)\]"
         Input_String = Regex.Replace(Input_String, pattern, "")
-        pattern = "\{([^)]*)\}"
+        pattern = "\{([^}]*)\}"
         Input_String = Regex.Replace(Input_String, pattern, "")
-        pattern = "\<([^)]*)\>"
+        pattern = "\<([^>]*)\>"
         Input_String = Regex.Replace(Input_String, pattern, "")
-        ' A single pass, so "A (x) B" gives "A B", but longer runs of spaces can remain.
-        Input_String = Input_String.Replace("  ", " ")
+        ' Every run of spaces left by the removed groups becomes one space.
+        Input_String = Regex.Replace(Input_String, " {2,}", " ")
         Input_String = Input_String.Trim()
         Dim Return_String As String = Input_String
         Return Return_String
@@ -102,7 +102,7 @@ Public Class Strings
         If new_array.Length = old_array.Length Then
             Dim y As Int32 = 0
             For Each strng As String In old_array
-                If Search_String.Contains(strng) Then
+                If strng.Length > 0 AndAlso Search_String.Contains(strng) Then
                     Search_String = Search_String.Replace(strng, new_array(y))
                     Search_String = Search_String.Replace("  ", " ")
                 End If
@@ -110,7 +110,7 @@ Public Class Strings
             Next
         Else
             For Each strng As String In old_array
-                If Search_String.Contains(strng) Then
+                If strng.Length > 0 AndAlso Search_String.Contains(strng) Then
                     Search_String = Search_String.Replace(strng, new_array(0))
                     Search_String = Search_String.Replace("  ", " ")
                 End If
@@ -160,10 +160,12 @@ Public Class Strings
     End Function
     Public Function MeasureText(ByVal MyText As String, ByVal MyFont As Font) As SizeF
         ' The 1x1 bitmap only supplies a Graphics context to measure against.
-        Dim gr As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As New Bitmap(1, 1)
+        Dim gr As Graphics = Graphics.FromImage(bmp)
         Dim sz As SizeF = New SizeF
         sz = gr.MeasureString(MyText, MyFont)
         gr.Dispose()
+        bmp.Dispose()
         Return sz
     End Function
     ''' <summary>
