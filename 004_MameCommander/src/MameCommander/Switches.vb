@@ -109,120 +109,122 @@ Public Class Switches
         ' Jet 4.0 is a 32-bit provider, so the host process must run as 32-bit. The path is quoted
         ' so it may contain spaces.
         myConn.ConnectionString = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source='" & DB_Path & "'"
-        myConn.Open()
+        Try
+            myConn.Open()
 
-        ' Fill artwork table.
-        sql = "SELECT * FROM ArtworkData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        ' The adapter is built from the connection string, so it opens and closes its own
-        ' connection for Fill.
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        ' The DataSet table name given here is the key the Tables properties look up, and both
-        ' must stay spelled the same.
-        myDataAdapter.Fill(DS, "ArtworkData")
+            ' Fill artwork table.
+            sql = "SELECT * FROM ArtworkData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            ' The adapter is built from the connection string, so it opens and closes its own
+            ' connection for Fill.
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            ' The DataSet table name given here is the key the Tables properties look up, and both
+            ' must stay spelled the same.
+            myDataAdapter.Fill(DS, "ArtworkData")
 
-        ' Fill cheat table.
-        sql = "SELECT * From CheatData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "CheatData")
+            ' Fill cheat table.
+            sql = "SELECT * From CheatData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "CheatData")
 
-        ' Fill Direct3D table.
-        sql = "SELECT * From Direct3DData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "Direct3DData")
+            ' Fill Direct3D table.
+            sql = "SELECT * From Direct3DData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "Direct3DData")
 
-        ' Fill DirectDraw Table.
-        sql = "SELECT * From DirectDrawData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "DirectDrawData")
+            ' Fill DirectDraw Table.
+            sql = "SELECT * From DirectDrawData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "DirectDrawData")
 
-        ' Fill full screen table.
-        sql = "SELECT * From FullScreenData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "FullScreenData")
+            ' Fill full screen table.
+            sql = "SELECT * From FullScreenData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "FullScreenData")
 
-        ' Fill input table.
-        sql = "SELECT * From InputData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "InputData")
+            ' Fill input table.
+            sql = "SELECT * From InputData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "InputData")
 
-        ' Fill misc options table.
-        sql = "SELECT * From MiscData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "MiscData")
+            ' Fill misc options table.
+            sql = "SELECT * From MiscData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "MiscData")
 
-        ' Fill path options table.
-        sql = "SELECT * From PathData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "PathData")
+            ' Fill path options table.
+            sql = "SELECT * From PathData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "PathData")
 
-        ' Fill performance options table.
-        sql = "SELECT * From PerformanceData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "PerformanceData")
+            ' Fill performance options table.
+            sql = "SELECT * From PerformanceData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "PerformanceData")
 
-        ' Fill rotation options table.
-        sql = "SELECT * From RotationData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "RotationData")
+            ' Fill rotation options table.
+            sql = "SELECT * From RotationData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "RotationData")
 
-        ' Fill save state options table.
-        sql = "SELECT * From SaveStateData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "SaveStateData")
+            ' Fill save state options table.
+            sql = "SELECT * From SaveStateData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "SaveStateData")
 
-        ' Fill screen options table.
-        sql = "SELECT * From ScreenData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "ScreenData")
+            ' Fill screen options table.
+            sql = "SELECT * From ScreenData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "ScreenData")
 
-        ' Fill sound options table.
-        sql = "SELECT * From SoundData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "SoundData")
+            ' Fill sound options table.
+            sql = "SELECT * From SoundData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "SoundData")
 
-        ' Fill vector table.
-        sql = "SELECT * From VectorData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "VectorData")
+            ' Fill vector table.
+            sql = "SELECT * From VectorData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "VectorData")
 
-        ' Fill window specific options table.
-        sql = "SELECT * From WindowSpecificData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        ' Source names are not uniform: WindowSpecificData has no "s" while the next two start
-        ' with Windows.
-        myDataAdapter.Fill(DS, "WindowSpecificData")
+            ' Fill window specific options table.
+            sql = "SELECT * From WindowSpecificData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            ' Source names are not uniform: WindowSpecificData has no "s" while the next two start
+            ' with Windows.
+            myDataAdapter.Fill(DS, "WindowSpecificData")
 
-        ' Fill window performance options table.
-        sql = "SELECT * From WindowsPerformanceData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "WindowsPerformanceData")
+            ' Fill window performance options table.
+            sql = "SELECT * From WindowsPerformanceData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "WindowsPerformanceData")
 
-        ' Fill window video options table.
-        sql = "SELECT * From WindowsVideoData"
-        DBCmd = New OleDbCommand(sql, myConn)
-        myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
-        myDataAdapter.Fill(DS, "WindowsVideoData")
+            ' Fill window video options table.
+            sql = "SELECT * From WindowsVideoData"
+            DBCmd = New OleDbCommand(sql, myConn)
+            myDataAdapter = New OleDb.OleDbDataAdapter(sql, myConn.ConnectionString)
+            myDataAdapter.Fill(DS, "WindowsVideoData")
 
-
-        ' Close database connection.
-        myConn.Close()
-        myConn.Dispose()
+        Finally
+            ' Close database connection.
+            myConn.Close()
+            myConn.Dispose()
+        End Try
 
     End Sub
 
