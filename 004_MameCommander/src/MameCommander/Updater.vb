@@ -130,9 +130,10 @@ Public Class Updater
         WebCommand.CachePolicy = NoCache
         Dim xmlList As XmlDocument = New XmlDocument
         xmlList.XmlResolver = Nothing
-        Dim mystring As String = WebCommand.DownloadString(XML_Path)
+        Dim mystring As String = Nothing
         App_Name = Application_Name
         Try
+            mystring = WebCommand.DownloadString(XML_Path)
             xmlList.LoadXml(mystring)
 
             'Get The Application Information
@@ -144,6 +145,8 @@ Public Class Updater
         Catch ex As Exception
             log.Log_Error("Could not retrieve data!")
             Return False
+        Finally
+            WebCommand.Dispose()
         End Try
         Return True
     End Function
@@ -181,6 +184,7 @@ Public Class Updater
             End Using
         Catch ex As Exception
             log.Log_Error("Could not download update!", "UPDATER")
+            Return False
         End Try
 
         Dim old_extension As String = Path.Combine(Directory.GetCurrentDirectory(), File_Name)
