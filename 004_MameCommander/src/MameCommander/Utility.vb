@@ -70,6 +70,8 @@ Public Class Utility
             ' Errors are logged and not rethrown, so Run_Application carries on to its next log
             ' line.
             log.Log_Error("Could not launch process!", "Launch Process", ex.Message, ex.StackTrace)
+        Finally
+            Run_App.Dispose()
         End Try
 
     End Sub
@@ -89,28 +91,28 @@ Public Class Utility
         ' Split command string by spaces.
         For Each Piece As String In CommandString.Split(Piece_Char)
             ' A token that both starts and ends with a quote is already complete.
-            If quotes = False And Piece.Substring(0, 1) = """" And Piece.Substring(Piece.Length - 1, 1) = """" Then
+            If quotes = False And Piece.StartsWith("""") And Piece.EndsWith("""") Then
                 ' Single piece string, phrase from where we started this while loop.
                 Pieces.Add(Piece)
 
-            ElseIf quotes = False And Piece.Substring(0, 1) = """" Then
+            ElseIf quotes = False And Piece.StartsWith("""") Then
                 ' Start of multi-piece string.
                 quotes = True
                 ' The space removed by Split is put back, so "C:\Program and Files\mame.exe"
                 ' rejoin as "C:\Program Files\mame.exe" with the quotes kept.
                 quoteString = Piece & " "
 
-            ElseIf quotes = True And Piece.Substring(Piece.Length - 1, 1) <> """" Then
+            ElseIf quotes = True And Not Piece.EndsWith("""") Then
                 ' Inside multi-piece string.
                 quoteString = quoteString & Piece & " "
 
-            ElseIf quotes = True And Piece.Substring(Piece.Length - 1, 1) = """" Then
+            ElseIf quotes = True And Piece.EndsWith("""") Then
                 ' End of multi-piece string.
                 quotes = False
                 quoteString = quoteString & Piece
                 Pieces.Add(quoteString)
                 quoteString = Nothing
-            Else
+            ElseIf Piece <> "" Then
                 ' Non-string piece.
                 Pieces.Add(Piece)
             End If
@@ -118,7 +120,7 @@ Public Class Utility
 
 
         ' Extract EXE from pieces determined above.
-        EXE_String = Pieces.Item(0).ToString.Replace("""", "")
+        If Pieces.Count > 0 Then EXE_String = Pieces.Item(0).ToString.Replace("""", "")
 
         ' Add remaining pieces to ARG string.
         For n = 1 To Pieces.Count - 1
