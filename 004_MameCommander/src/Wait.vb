@@ -12,8 +12,9 @@ Public Class Wait
 
     Private Sub Form_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' The form has no border, so this draws a black frame around its edge.
-        Dim p As New Pen(Color.Black, 5) ' thickness of 5.
-        e.Graphics.DrawRectangle(p, 0, 0, Me.Width, Me.Height)
+        Using p As New Pen(Color.Black, 5) ' thickness of 5.
+            e.Graphics.DrawRectangle(p, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
 End Class
