@@ -174,6 +174,9 @@ Public Class Config
         If Not last_run = Nothing Then
             Me.Label_Status_Header.Text = "LAST RUN:"
             Me.Label_Status_Info.Text = last_run
+        Else
+            Me.Label_Status_Header.Text = ""
+            Me.Label_Status_Info.Text = ""
         End If
 
     End Sub
