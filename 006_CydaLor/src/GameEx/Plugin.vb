@@ -764,7 +764,7 @@ Public Class Plugin
 
     End Sub
     ''' <summary>
-    ''' Resets every field Set_Game_Info writes. Game_Bio and Cmd_Line are not touched.
+    ''' Resets every field Set_Game_Info writes. Game_Bio is not touched.
     ''' </summary>
     Private Sub Clear_Game_Info()
         CydaLor.GameEx.Game.Info.Category = Nothing
@@ -789,6 +789,7 @@ Public Class Plugin
         CydaLor.GameEx.Game.Info.Title_Path = Nothing
         CydaLor.GameEx.Game.Info.Video_Path = Nothing
         CydaLor.GameEx.Game.Info.System_Bio = Nothing
+        CydaLor.GameEx.Game.Info.Cmd_Line = Nothing
     End Sub
 
     ''' <summary>
@@ -932,7 +933,7 @@ Public Class Plugin
         cmdLine = cmdLine.Replace("[snappath]", CydaLor.GameEx.Game.Info.Snap_Path)
         cmdLine = cmdLine.Replace("[titlepath]", CydaLor.GameEx.Game.Info.Title_Path)
         cmdLine = cmdLine.Replace("[videopath]", CydaLor.GameEx.Game.Info.Video_Path)
-        ' Cmd_Line is neither set by Set_Game_Info nor reset by Clear_Game_Info.
+        ' Cmd_Line is set by Set_Game_Info and reset by Clear_Game_Info.
         cmdLine = cmdLine.Replace("[cmdline]", CydaLor.GameEx.Game.Info.Cmd_Line)
 
         Return cmdLine
