@@ -144,9 +144,9 @@ Public Class Attract_Info
         BackColor = Color.Black
 
         Current_Monitor = Display.Read_Default_Attract_Screen
-        ' The setting must be a valid index into Screen.AllScreens. An index past the last
-        ' attached monitor throws here.
-        Current_Screen = Screen.AllScreens(Current_Monitor)
+        ' The setting is an index into Screen.AllScreens. An index past the last attached monitor
+        ' gives the last one.
+        Current_Screen = Screen.AllScreens(Math.Min(Current_Monitor, Screen.AllScreens.Length - 1))
 
         ' Starting at zero keeps the form invisible until Fade_In_Form raises the opacity after
         ' Shown.

@@ -65,8 +65,9 @@ Public Class Game_Controls
 
 
     ''' <summary>
-    ''' _Screen must be a valid index into Screen.AllScreens. A Timer of 0, the default, never
-    ''' starts Show_Timer, so only the key combination closes the form.
+    ''' _Screen is an index into Screen.AllScreens; one past the last screen gives the last one. A
+    ''' Timer of 0, the default, never starts Show_Timer, so only the key combination closes the
+    ''' form.
     ''' </summary>
     Public Sub New(ByVal CP_Image_Using As String, ByVal _Screen As Integer, Optional ByVal Timer As Integer = 0)
 
@@ -97,7 +98,7 @@ Public Class Game_Controls
         'SETUP VARIABLES
         '-----------------
         'SETUP CONTROL_SCREEN
-        Dim Control_Screen As Screen = Screen.AllScreens(_Screen)
+        Dim Control_Screen As Screen = Screen.AllScreens(Math.Min(_Screen, Screen.AllScreens.Length - 1))
 
         'SET BOUNDS / POSITION / HEIGHT / AND WIDTH
         '-----------------------------------------

@@ -146,8 +146,8 @@ Public Class Jukebox
             _Scr = Settings.Default_Screen
         End If
 
-        ' Screen.AllScreens is zero-based, and an index at or past its count throws here.
-        Dim Display As Screen = Screen.AllScreens(_Scr)
+        ' Screen.AllScreens is zero-based, and an index at or past its count gives the last screen.
+        Dim Display As Screen = Screen.AllScreens(Math.Min(_Scr, Screen.AllScreens.Length - 1))
 
         Me.StartPosition = FormStartPosition.Manual
         ' The form starts invisible, and the Shown handler fades it in.
