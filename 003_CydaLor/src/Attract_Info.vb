@@ -785,7 +785,7 @@ Public Class Attract_Info
         Dim i As Double = 0.05
 
         Do
-            Me.Opacity = i
+            Set_Opacity(i)
             System.Threading.Thread.Sleep(50)
             i = i + 0.05
         Loop While (i <= 0.9)
@@ -800,7 +800,7 @@ Public Class Attract_Info
             Dim i As Double = 0.2
 
             Do
-                Me.Opacity = i
+                Set_Opacity(i)
                 System.Threading.Thread.Sleep(50)
                 i = i + -0.05
             Loop While (i >= 0.05)
@@ -808,13 +808,13 @@ Public Class Attract_Info
             Dim i As Double = 0.85
 
             Do
-                Me.Opacity = i
+                Set_Opacity(i)
                 System.Threading.Thread.Sleep(50)
                 i = i + -0.05
             Loop While (i >= 0.05)
         End If
 
-        Me.Close()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     Private Sub Fade_In_Duration()
@@ -823,7 +823,7 @@ Public Class Attract_Info
         Dim i As Double = 0.2
 
         Do
-            Me.Opacity = i
+            Set_Opacity(i)
             System.Threading.Thread.Sleep(100)
             i = i + 0.05
         Loop While (i <= 0.9)
@@ -836,11 +836,19 @@ Public Class Attract_Info
         Dim i As Double = 0.85
 
         Do
-            Me.Opacity = i
+            Set_Opacity(i)
             System.Threading.Thread.Sleep(100)
             i = i + -0.05
         Loop While (i >= 0.2)
 
+    End Sub
+
+    Private Sub Set_Opacity(ByVal Value As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
+        Else
+            Me.Opacity = Value
+        End If
     End Sub
 #End Region    'Controls the form's transparency on open and close
 End Class

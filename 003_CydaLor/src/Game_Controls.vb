@@ -228,7 +228,7 @@ Public Class Game_Controls
         Dim fd As Double = 0.05
 
         Do
-            Me.Opacity = fd
+            Set_Opacity(fd)
             Thread.Sleep(50)
             fd += 0.05
         Loop Until fd > 0.9
@@ -248,7 +248,7 @@ Public Class Game_Controls
         Dim fd As Double = 0.85
 
         Do
-            Me.Opacity = fd
+            Set_Opacity(fd)
             Thread.Sleep(50)
             fd -= 0.05
         Loop Until fd < 0.05
@@ -256,7 +256,15 @@ Public Class Game_Controls
         ' Reset before Close, so the flag is already false when the form goes away.
         Visualizer.CP_Showing = False
         Fading = False
-        Me.Close()
+        Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
+    End Sub
+
+    Private Sub Set_Opacity(ByVal Value As Double)
+        If Me.InvokeRequired Then
+            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
+        Else
+            Me.Opacity = Value
+        End If
     End Sub
 #End Region
 
