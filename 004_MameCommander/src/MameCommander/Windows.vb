@@ -78,11 +78,12 @@ Public Class Windows
     ''' <param name="Process_Name">The name of the executable to kill.</param>
     Public Function Kill_Process_By_Name(ByVal Process_Name As String) As Boolean
         Dim tmp_proc As Process
+        Dim Killed As Boolean = False
         For Each tmp_proc In Process.GetProcessesByName(Process_Name)
             tmp_proc.Kill()
-            Return True
+            Killed = True
         Next
-        Return False
+        Return Killed
     End Function
 
     ''' <summary>
