@@ -75,6 +75,9 @@ Public Class DTLoaderTests
         GameExInstall.Control_Of(Of Button)(c, "Button_Save").PerformClick()
         x.Load(Folder & "/Settings.xml")
         Assert.Null(x.Read_Emu_In_Command(2))
+        ' An edit after a save can be saved again.
+        GameExInstall.Control_Of(Of TextBox)(c, "Text_Unmount_Cmd").Text = "-unmount 1"
+        Assert.True(GameExInstall.Control_Of(Of Button)(c, "Button_Save").Enabled)
         c.Close()
     End Sub
 End Class

@@ -16,7 +16,12 @@ Public Class GameInfoServiceTests
 
     <Fact>
     Public Sub Stats_MergeTheDatabaseCountAndCountThePlay_UnlessTheEmulatorIsDisabled()
+        ' A GameEx without a games database still runs the game.
         Directory.CreateDirectory(GameExInstall.Root & "/DATA")
+        File.Delete(GameExInstall.Root & "/DATA/data.db3")
+        Dim p = GameInfoTests.Start()
+        p.Event_GameRun(Game())
+        p.Event_GameExit(Game())
         Using db As New SQLiteConnection("Data Source=" & GameExInstall.Root & "/DATA/data.db3;Version=3;")
             db.Open()
             Using c As New SQLiteCommand("CREATE TABLE IF NOT EXISTS Data(RomFile TEXT, Favorite TEXT, TimesPlayed TEXT); DELETE FROM Data; INSERT INTO Data VALUES(@rom, 'True', @times)", db)
@@ -30,7 +35,7 @@ Public Class GameInfoServiceTests
         x.Write_Times_Played("1", "smetroid", "3")
         x.Write_Emu_Disabled("1", "False")
         x.Save()
-        Dim p = GameInfoTests.Start()
+        p = GameInfoTests.Start()
         p.Event_GameSelect(Game())
         p.Event_GameRun(Game())
         p.Event_GameExit(Game())

@@ -146,9 +146,23 @@ Public Class GameInfoTests
     End Sub
     <Fact>
     Public Sub AttractMode_OpensOnTheScreenSaverAndClosesOnStandby()
+        ' A screen past the attached ones, as the default second screen is on one monitor, gives the last screen.
+        Dim x As New CydaLor.XML
+        x.Load(Settings)
+        x.Write_Attract_Screen_Setting("5")
+        x.Save()
         Dim p = Start()
         p.Event_ScreenSaver(CydaLor.Objects.Enums.Screensaver_Type.Attract)
         Assert.Single(Application.OpenForms.OfType(Of Attract)())
+        ' A song played in attract mode opens the jukebox, whose album art the attract screen follows.
+        For Each Key In {"Artist=Daft Punk", "Album=Discovery", "SongMovie=One More Time"}
+            Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\GameEx\LCD", Key.Split("="c)(0), Key.Split("="c)(1))
+        Next
+        For i = 1 To 6
+            p.Event_Timer(GameExInstall.Ptr(Game("")))
+        Next
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\GameEx\LCD")
+        Application.OpenForms.OfType(Of Jukebox)().Single.Close()
         p.Event_ScreenSaver(CydaLor.Objects.Enums.Screensaver_Type.Standby)
         Assert.Empty(Application.OpenForms.OfType(Of Attract)())
     End Sub

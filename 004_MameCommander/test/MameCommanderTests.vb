@@ -140,5 +140,7 @@ Public Class MameCommanderTests
         Assert.Equal(0, m.Search_MAME(MameCommander.MAME.Search_Type.Rom_Name, "pac").Rows.Count)
         Assert.Equal(2, m.Get_Dip_Switches("pacman").Rows.Count)
         Assert.Equal("pacman.6e", m.Get_Rom_List("pacman").Rows(0)("name"))
+        ' A support file given under GameEx's data folder, as in GameEx.ini, lies in that folder.
+        Assert.Equal(MameCommander.GameEx.Paths.Data_Path & "\catver.ini", MameCommander.GameEx.Paths.Fix_Data_Path("/DATA/catver.ini"))
     End Sub
 End Class
