@@ -68,8 +68,7 @@ Namespace CydaLor
             ''' </summary>
             Public Shared ReadOnly Property Theme_Logo_Path(ByVal Theme_Name As String) As String
                 Get
-                    Dim s As String = Path.Combine(Themes_Path & "\" & Theme_Name, "MEDIA\LOGOS")
-                    Return s
+                    Return Path.Combine(Themes_Path & "\" & Theme_Name, "MEDIA\LOGOS")
                 End Get
             End Property
 

@@ -6,14 +6,12 @@ Public Class Times
 
         ' HH wraps every 24 hours and whole days are dropped, so 90061 seconds gives "01:01:01".
         ' Negative input throws.
-        Dim _Time As String = Format(DateAdd("s", Seconds, "00:00:00"), "HH:mm:ss")
-        Return _Time
+        Return Format(DateAdd("s", Seconds, "00:00:00"), "HH:mm:ss")
 
     End Function
     Public Function Time_Now(ByVal Format As String) As String
 
-        Dim _Time As String = Date.Now.ToString(Format)
-        Return _Time
+        Return Date.Now.ToString(Format)
 
     End Function
 

@@ -214,8 +214,7 @@ Namespace MameCommander
             Dim xmlQuery As String = "game"
             Dim nodeList As XmlNodeList = docElement.SelectNodes(xmlQuery)
             Dim value As Integer = nodeList.Count
-            Dim valuestring As String = value.ToString()
-            Return valuestring
+            Return value.ToString()
         End Function
 
         ''' <summary>

@@ -6,8 +6,7 @@ Public Class Strings
     ''' empty string gives Right a negative length, which throws.
     ''' </summary>
     Public Function Scroll_Text(ByVal Input_String As String) As String
-        Dim temp_string As String = Right(Input_String, Input_String.Length - 1) & Left(Input_String, 1)
-        Return temp_string
+        Return Right(Input_String, Input_String.Length - 1) & Left(Input_String, 1)
     End Function
     Public Function Strip_GameEx_Media_String(ByVal Input_String As String) As String
         Input_String = Replace(Input_String, "/", "")
@@ -39,8 +38,7 @@ Public Class Strings
         ' One pass only, so "..." becomes "..".
         Input_String = Replace(Input_String, "..", ".")
         Input_String = Replace(Input_String, ":", "")
-        Dim Return_String As String = Input_String
-        Return Return_String
+        Return Input_String
     End Function
     Public Function Remove_Bracketed_Text(ByVal Input_String As String) As String
         Dim pattern As String = "\(([^)]*)\)"
@@ -54,8 +52,7 @@ Public Class Strings
         ' Every run of spaces left by the removed groups becomes one space.
         Input_String = Regex.Replace(Input_String, " {2,}", " ")
         Input_String = Input_String.Trim()
-        Dim Return_String As String = Input_String
-        Return Return_String
+        Return Input_String
     End Function
     Public Function Strip_HTML_Tags(ByVal Input_String As String) As String
         ' Tags are stripped before entities are decoded. "&amp;" is decoded after the other
@@ -70,8 +67,7 @@ Public Class Strings
         Input_String = Replace(Input_String, "&#039;", "'")
         Input_String = Replace(Input_String, "  ", " ")
         Input_String = Input_String.Trim()
-        Dim Return_String As String = Input_String
-        Return Return_String
+        Return Input_String
     End Function
     Public Function Replace_Line_Breaks(ByVal Input_String As String, ByVal Line_Feed_Chr As String) As String
         Input_String = Input_String.Replace(Line_Feed_Chr, vbNewLine)

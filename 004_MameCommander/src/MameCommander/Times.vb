@@ -3,13 +3,11 @@ Public Class Times
 
     Function Seconds_To_Time(ByVal Seconds As Double) As String
         ' Hours wrap each day: 3725 gives 01:02:05, 90000 gives 01:00:00.
-        Dim Time As String = Format(DateAdd("s", Seconds, "00:00:00"), "HH:mm:ss")
-        Return Time
+        Return Format(DateAdd("s", Seconds, "00:00:00"), "HH:mm:ss")
     End Function
 
     Function Time_Now(ByVal Format As String) As String
-        Dim Today As String = DateTime.Now.ToString(Format)
-        Return Today
+        Return DateTime.Now.ToString(Format)
     End Function
 
 End Class

@@ -185,8 +185,7 @@ Public Class XML
         Dim node As XmlNode = Launcher_XML.SelectSingleNode("quicklaunch/emulator[@number=" & XPath_Literal(EmuNumber) & "]/switch[@name=" & XPath_Literal(SwitchName) & "]/type")
         If Not node Is Nothing Then
             Try
-                Dim test As Integer = CInt(node.InnerText)
-                Return test
+                Return CInt(node.InnerText)
             Catch ex As Exception
             End Try
         End If
