@@ -80,16 +80,16 @@ Public Class Configuration
 
         'INITIALIZE LOGGER //
         If Logger.Setup.Debug_Mode Then
-            log.Initialize("MAME Commander 2", "2.1.4", True)
+            log.Initialize("MAME Commander 2", Global.GameEx.PluginInfo.Version, True)
         Else
-            log.Initialize("MAME Commander 2", "2.1.4")
+            log.Initialize("MAME Commander 2", Global.GameEx.PluginInfo.Version)
         End If
 
         'LOAD XML //
         xml.Load(Path.Combine(Plugin_Path, "Settings.xml"))
 
         'SET PLUGIN VERSION //
-        xml.Write_Plugin_Version("2.1.4")
+        xml.Write_Plugin_Version(Global.GameEx.PluginInfo.Version)
 
         'SAVE LOGGER LOG //
         log.Log_Data("Settings loaded OK!")

@@ -510,7 +510,7 @@ Public Class Plugin
   End Property
   ReadOnly Property PluginVersion() As String
     Get
-      Return "1.41"
+      Return PluginInfo.PluginVersion
     End Get
   End Property
 

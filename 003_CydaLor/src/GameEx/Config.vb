@@ -107,7 +107,7 @@ Public Class Config
         xml.Load(Path.Combine(Application.StartupPath, "PLUGINS\Game Info\Settings.xml"))
         ' The version is written on every load. It reaches the file only when something later
         ' calls Save.
-        xml.Write_Plugin_Version("1.2.1")
+        xml.Write_Plugin_Version(PluginInfo.Version)
 
         xml.Load_Custom_Labels()
 

@@ -944,7 +944,7 @@ Public Class Plugin
 
     Public ReadOnly Property Version() As String
         Get
-            Return "1.2.1"
+            Return PluginInfo.Version
         End Get
     End Property
 
@@ -968,7 +968,7 @@ Public Class Plugin
 
     Public ReadOnly Property PluginVersion() As String
         Get
-            Return "1.41"
+            Return PluginInfo.PluginVersion
         End Get
     End Property
 
@@ -1411,9 +1411,9 @@ Public Class Plugin
         End If
 
         If CydaLor.Logger.Setup.Debug_Mode Then
-            log.Initialize("Game Data Plugin", "1.2.1", True)
+            log.Initialize("Game Data Plugin", PluginInfo.Version, True)
         Else
-            log.Initialize("Game Data Plugin", "1.2.1")
+            log.Initialize("Game Data Plugin", PluginInfo.Version)
         End If
 
         log.Log_Data("GameEx", Info.GameExVersion + " initialized OK!")
@@ -1430,7 +1430,7 @@ Public Class Plugin
         End If
 
         ' The running version is written back to the settings file on every start.
-        xml.Write_Plugin_Version("1.2.1")
+        xml.Write_Plugin_Version(PluginInfo.Version)
 
         If CydaLor.Logger.Setup.Debug_Mode Then log.Log_Data("Loading settings!", "INIT PLUGIN")
 
@@ -1489,7 +1489,7 @@ Public Class Plugin
 
         ' A version string containing "u" skips the online lookup but still refreshes the
         ' high-score data.
-        If "1.2.1".Contains("u") Then
+        If PluginInfo.Version.Contains("u") Then
             log.Log_Data("Beta build detected, so not updatiung!", "VER CHECK")
 
             log.Log_Data("Checking HiScore version...", "VER CHECK")
@@ -1581,13 +1581,13 @@ Public Class Plugin
         Up_Doc = Nothing
 
         ' The check runs only when a version was found, the versions differ as text and the current version has no "b".
-        If Not Updater_Info.Available_Version = Nothing And Not Updater_Info.Available_Version = "1.2.1" And Not "1.2.1".Contains("b") Then
+        If Not Updater_Info.Available_Version = Nothing And Not Updater_Info.Available_Version = PluginInfo.Version And Not PluginInfo.Version.Contains("b") Then
             Try
                 ' Versions are compared as whole numbers after removing dots and "b". Example:
                 ' "1.3.0" gives 130, which beats the current 121. A string that cannot convert
                 ' throws, and the catch below still flags an update.
                 Dim Available_Version As Integer = Updater_Info.Available_Version.Replace(".", "").Replace("b", "")
-                Dim Current_Version As Integer = "1.2.1".Replace(".", "")
+                Dim Current_Version As Integer = PluginInfo.Version.Replace(".", "")
 
                 If Available_Version > Current_Version Then
                     If CydaLor.Logger.Setup.Debug_Mode Then log.Log_Data("Update detected!", "VER CHECK")

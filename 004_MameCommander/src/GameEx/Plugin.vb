@@ -248,16 +248,16 @@ Public Class Plugin
         End If
 
         If MameCommander.Logger.Setup.Debug_Mode Then
-            log.Initialize("MAME Commander 2", "2.1.4", True)
+            log.Initialize("MAME Commander 2", PluginInfo.Version, True)
         Else
-            log.Initialize("MAME Commander 2", "2.1.4")
+            log.Initialize("MAME Commander 2", PluginInfo.Version)
         End If
 
         log.Log_Data("[GameEx] v" & Info.GameExVersion & " initialized OK!")
 
         ' Settings must be loaded before the version is written into them.
         xml.Load(IO.Path.Combine(Paths_Plugin, "Settings.xml"))
-        xml.Write_Plugin_Version("2.1.4")
+        xml.Write_Plugin_Version(PluginInfo.Version)
 
         If MameCommander.Logger.Setup.Debug_Mode Then log.Log_Data("Loading settings!", "INIT PLUGIN")
 
@@ -1125,7 +1125,7 @@ Public Sub Event_App_Exit()
 
     Public ReadOnly Property Version() As String
         Get
-            Return "2.1.4"
+            Return PluginInfo.Version
         End Get
 
     End Property
