@@ -310,23 +310,22 @@ Public Class Colors
         ' Just in Case
         If No_White = True Or No_Black = True Then
 
-            ' 7 is Black and 135 is White, counting from Alice_Blue = 0. Each loop stops at the
-            ' first value that is not excluded. At most two of the 139 drawable values are
-            ' excluded, so a redraw is rarely needed more than once.
+            ' Each loop stops at the first value that is not excluded. At most two of the 139
+            ' drawable values are excluded, so a redraw is rarely needed more than once.
             If No_White = True And No_Black = True Then
                 ' With both flags set, redraw until num is neither Black nor White.
-                Do Until Not num = 7 And Not num = 135
+                Do Until Not num = Color_Names.Black And Not num = Color_Names.White
                     num = generator.Next(0, 139)
                 Loop
             ElseIf No_White = True And No_Black = False Then
-                ' Only No_White is set, so only 135 is redrawn.
-                Do Until Not num = 135
+                ' Only No_White is set, so only White is redrawn.
+                Do Until Not num = Color_Names.White
                     num = generator.Next(0, 139)
                 Loop
             ElseIf No_White = False Or No_Black = True Then
                 ' This branch is reached only when No_Black alone is True, because the outer If
                 ' and the two branches above rule out every other combination.
-                Do Until Not num = 7
+                Do Until Not num = Color_Names.Black
                     num = generator.Next(0, 139)
                 Loop
             End If

@@ -7,7 +7,7 @@ Public Class Colors
 
     ''' <summary>
     ''' Member order sets each numeric value, counting from zero, so the 139 members run from 0 to
-    ''' 138. Get_Random_Color hard-codes Black as 7 and White as 135, and Get_ComboBox_Color casts a
+    ''' 138. Get_Random_Color draws a plain integer in that range, and Get_ComboBox_Color casts a
     ''' plain integer to this type. Inserting, removing or reordering a member shifts what those
     ''' numbers mean.
     ''' </summary>
@@ -468,19 +468,18 @@ Public Class Colors
         ' With neither flag set, the first draw is used as it is.
         If No_White = True Or No_Black = True Then
             If No_White = True And No_Black = True Then
-                ' 7 is Black and 135 is White in Color_Names. Each draw has a 137 in 139 chance of
-                ' passing, so the loop rarely repeats.
-                While (Num = 7) Or (Num = 135)
+                ' Each draw has a 137 in 139 chance of passing, so the loop rarely repeats.
+                While (Num = Color_Names.Black) Or (Num = Color_Names.White)
                     Num = Rnd_Class.Next(0, 139)
                 End While
             ElseIf No_White = True And No_Black = False Then
-                ' Only White (135) is rejected here.
-                While Num = 135
+                ' Only White is rejected here.
+                While Num = Color_Names.White
                     Num = Rnd_Class.Next(0, 139)
                 End While
             ElseIf No_White = False Or No_Black = True Then
-                ' Only Black (7) is rejected here.
-                While Num = 7
+                ' Only Black is rejected here.
+                While Num = Color_Names.Black
                     Num = Rnd_Class.Next(0, 139)
                 End While
             End If
