@@ -1150,7 +1150,7 @@ Public Sub Event_App_Exit()
 
     Public ReadOnly Property PluginVersion() As String
         Get
-            Return "1.40"
+            Return PluginInfo.PluginVersion
         End Get
     End Property
 
