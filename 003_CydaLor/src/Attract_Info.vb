@@ -785,7 +785,7 @@ Public Class Attract_Info
         Dim i As Double = 0.05
 
         Do
-            Set_Opacity(i)
+            Set_Opacity(Me, i)
             System.Threading.Thread.Sleep(50)
             i = i + 0.05
         Loop While (i <= 0.9)
@@ -800,7 +800,7 @@ Public Class Attract_Info
             Dim i As Double = 0.2
 
             Do
-                Set_Opacity(i)
+                Set_Opacity(Me, i)
                 System.Threading.Thread.Sleep(50)
                 i = i + -0.05
             Loop While (i >= 0.05)
@@ -808,7 +808,7 @@ Public Class Attract_Info
             Dim i As Double = 0.85
 
             Do
-                Set_Opacity(i)
+                Set_Opacity(Me, i)
                 System.Threading.Thread.Sleep(50)
                 i = i + -0.05
             Loop While (i >= 0.05)
@@ -823,7 +823,7 @@ Public Class Attract_Info
         Dim i As Double = 0.2
 
         Do
-            Set_Opacity(i)
+            Set_Opacity(Me, i)
             System.Threading.Thread.Sleep(100)
             i = i + 0.05
         Loop While (i <= 0.9)
@@ -836,19 +836,11 @@ Public Class Attract_Info
         Dim i As Double = 0.85
 
         Do
-            Set_Opacity(i)
+            Set_Opacity(Me, i)
             System.Threading.Thread.Sleep(100)
             i = i + -0.05
         Loop While (i >= 0.2)
 
-    End Sub
-
-    Private Sub Set_Opacity(ByVal Value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
-        Else
-            Me.Opacity = Value
-        End If
     End Sub
 #End Region    'Controls the form's transparency on open and close
 End Class

@@ -311,7 +311,7 @@ Public Class Dialog
         Dim fd As Double = 0.05
 
         Do
-            Set_Opacity(fd)
+            Set_Opacity(Me, fd)
             Thread.Sleep(50)
             fd += 0.05
         Loop Until fd > 0.9
@@ -460,21 +460,13 @@ Public Class Dialog
         Dim fd As Double = 0.85
 
         Do
-            Set_Opacity(fd)
+            Set_Opacity(Me, fd)
             Thread.Sleep(50)
             fd -= 0.05
         Loop Until fd < 0.05
 
         ' Closing raises FormClosing, which stops both timers.
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
-    End Sub
-
-    Private Sub Set_Opacity(ByVal value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), value)
-        Else
-            Me.Opacity = value
-        End If
     End Sub
 
 End Class

@@ -15,4 +15,15 @@ Module Form_Thread
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Sets the form's opacity on the form's thread; a fade thread calls this for each step.
+    ''' </summary>
+    Public Sub Set_Opacity(ByVal Target As Form, ByVal Value As Double)
+        If Target.InvokeRequired Then
+            Run_On_Form_Thread(Target, New Action(Of Form, Double)(AddressOf Set_Opacity), Target, Value)
+        Else
+            Target.Opacity = Value
+        End If
+    End Sub
+
 End Module

@@ -228,7 +228,7 @@ Public Class Game_Controls
         Dim fd As Double = 0.05
 
         Do
-            Set_Opacity(fd)
+            Set_Opacity(Me, fd)
             Thread.Sleep(50)
             fd += 0.05
         Loop Until fd > 0.9
@@ -248,7 +248,7 @@ Public Class Game_Controls
         Dim fd As Double = 0.85
 
         Do
-            Set_Opacity(fd)
+            Set_Opacity(Me, fd)
             Thread.Sleep(50)
             fd -= 0.05
         Loop Until fd < 0.05
@@ -257,14 +257,6 @@ Public Class Game_Controls
         Visualizer.CP_Showing = False
         Fading = False
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
-    End Sub
-
-    Private Sub Set_Opacity(ByVal Value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
-        Else
-            Me.Opacity = Value
-        End If
     End Sub
 #End Region
 

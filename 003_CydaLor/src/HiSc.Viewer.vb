@@ -394,7 +394,7 @@ Public Class HiScoreDisplay
         ' Steps of 0.05 every 50 ms take about 0.9 s. The loop stops once past 0.9, so the form
         ' never reaches full opacity.
         Do Until Fade_Count > 0.9
-            Set_Opacity(Fade_Count)
+            Set_Opacity(Me, Fade_Count)
             Thread.Sleep(50)
             Fade_Count += 0.05
         Loop
@@ -407,7 +407,7 @@ Public Class HiScoreDisplay
         Dim Fade_Count As Double = 0.85
         ' Goes from 0.85 down to about 0.05 in steps of 50 ms, about 0.85 s.
         Do Until Fade_Count < 0.05
-            Set_Opacity(Fade_Count)
+            Set_Opacity(Me, Fade_Count)
             Thread.Sleep(50)
             Fade_Count -= 0.05
         Loop
@@ -419,11 +419,11 @@ Public Class HiScoreDisplay
     Private Sub Fade_In_Form_Hide()
         Fading = True
         ' Opacity is set before Show so the form reappears faint instead of at its last value.
-        Set_Opacity(0.05)
+        Set_Opacity(Me, 0.05)
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Show))
         Dim Fade_Count As Double = 0.05
         Do Until Fade_Count > 0.9
-            Set_Opacity(Fade_Count)
+            Set_Opacity(Me, Fade_Count)
             Thread.Sleep(50)
             Fade_Count += 0.05
         Loop
@@ -435,7 +435,7 @@ Public Class HiScoreDisplay
         Fading = True
         Dim Fade_Count As Double = 0.85
         Do Until Fade_Count < 0.05
-            Set_Opacity(Fade_Count)
+            Set_Opacity(Me, Fade_Count)
             Thread.Sleep(50)
             Fade_Count -= 0.05
         Loop
@@ -443,14 +443,6 @@ Public Class HiScoreDisplay
         ' The form stays alive when hidden. Show_Timer keeps counting, so it still closes itself
         ' on schedule.
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Hide))
-    End Sub
-
-    Private Sub Set_Opacity(ByVal Value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
-        Else
-            Me.Opacity = Value
-        End If
     End Sub
 
 End Class

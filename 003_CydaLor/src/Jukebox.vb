@@ -1211,7 +1211,7 @@ Public Class Jukebox
 
         Do While i <= 0.9
 
-            Set_Opacity(i)
+            Set_Opacity(Me, i)
             Threading.Thread.Sleep(50)
             i += 0.05
 
@@ -1234,7 +1234,7 @@ Public Class Jukebox
 
         Do While i >= 0.05
 
-            Set_Opacity(i)
+            Set_Opacity(Me, i)
             Threading.Thread.Sleep(50)
             i -= 0.05
 
@@ -1246,14 +1246,6 @@ Public Class Jukebox
 
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
 
-    End Sub
-
-    Private Sub Set_Opacity(ByVal Value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
-        Else
-            Me.Opacity = Value
-        End If
     End Sub
 
 End Class

@@ -205,7 +205,7 @@ Public Class Preview_Img
         Dim StepX As Double = 0.05
         ' About 18 steps of 50 ms, ending near 0.9 opacity rather than fully opaque.
         While StepX <= 0.9
-            Set_Opacity(StepX)
+            Set_Opacity(Me, StepX)
             System.Threading.Thread.Sleep(50)
             StepX += 0.05
         End While
@@ -215,19 +215,11 @@ Public Class Preview_Img
         ' Starts just below the fade-in peak. The form closes only after the last step.
         Dim StepX As Double = 0.85
         While StepX >= 0.05
-            Set_Opacity(StepX)
+            Set_Opacity(Me, StepX)
             System.Threading.Thread.Sleep(50)
             StepX += -0.05
         End While
         Run_On_Form_Thread(Me, New MethodInvoker(AddressOf Me.Close))
-    End Sub
-
-    Private Sub Set_Opacity(ByVal Value As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), Value)
-        Else
-            Me.Opacity = Value
-        End If
     End Sub
 
     Private Sub Timer_Scroll_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Scroll.Tick

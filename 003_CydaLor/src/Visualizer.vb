@@ -1191,7 +1191,7 @@ Public Class Visualizer
         For y = 0.05 To 0.9 Step 0.05
 
             'Set Opacity
-            Set_Opacity(y)
+            Set_Opacity(Me, y)
 
             'Wait
             Thread.Sleep(30)
@@ -1228,7 +1228,7 @@ Public Class Visualizer
         For y = 0.85 To 0.05 Step -0.05
 
             'Set Opacity
-            Set_Opacity(y)
+            Set_Opacity(Me, y)
 
             'Wait
             Thread.Sleep(30)
@@ -1254,7 +1254,7 @@ Public Class Visualizer
         For y = 0.05 To 0.9 Step 0.05
 
             'Set Opacity
-            Set_Opacity(y)
+            Set_Opacity(Me, y)
 
             'Wait
             Thread.Sleep(50)
@@ -1277,15 +1277,6 @@ Public Class Visualizer
 
         Next
 
-    End Sub
-
-    'Set Opacity on the UI Thread
-    Private Sub Set_Opacity(ByVal o As Double)
-        If Me.InvokeRequired Then
-            Run_On_Form_Thread(Me, New Action(Of Double)(AddressOf Set_Opacity), o)
-        Else
-            Me.Opacity = o
-        End If
     End Sub
 
 #End Region
