@@ -164,6 +164,8 @@ Public Class CP_Config
     Private Sub Button_Remove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Remove.Click
 
         Dim idx As Integer = Combo_Emulators.SelectedIndex
+        ' With no emulators listed nothing is selected, and there is nothing to remove.
+        If idx < 0 Then Exit Sub
 
         ' Removal is saved at once, separate from Apply.
         xml.Remove_CP_Settings(dt_e.Rows(idx).Item("EmuNum").ToString)

@@ -129,6 +129,12 @@ Public Class GameInfoTests
         GameExInstall.Control_Of(Of Button)(c, "Button_Remove").PerformClick()
         Assert.Null(x.Read_CP_Path("1"))
         c.Close()
+        ' With no emulators listed, Remove has nothing to remove.
+        Dim None As New CP_Config(Emus.Clone())
+        None.Show()
+        GameExInstall.Control_Of(Of CheckBox)(None, "Check_Enable_CP").Checked = True
+        GameExInstall.Control_Of(Of Button)(None, "Button_Remove").PerformClick()
+        None.Close()
 
         Dim l As New Label_Config
         l.Show()
