@@ -54,6 +54,8 @@ Public Class GameInfoServiceTests
         Dim Install As New CydaLor.GameEx
         Directory.CreateDirectory(Folder)
         File.Delete(Local)
+        ' With no local copy yet, the tables come back empty.
+        Assert.Equal(0, New CydaLor.HiScore().Fill_Data_Sets("pacman").Tables("HighScores").Rows.Count)
         Dim hs As New CydaLor.HiScore
         hs.Update_HiScore_XML()
         Assert.True(hs.Is_HiScore("pacman"))

@@ -84,7 +84,7 @@ Public Class HiScore
 
     ''' <summary>
     ''' Returns a DataSet named after rom with the tables HighScores, DipSwitches and Notes. With no
-    ''' matching game the tables come back empty, and Notes still has its one row.
+    ''' matching game, or no local copy, the tables come back empty, and Notes still has its one row.
     ''' </summary>
     Public Function Fill_Data_Sets(ByVal rom As String) As DataSet
         If HiScore_XML Is Nothing Then Load_HiScore_XML()
@@ -127,7 +127,8 @@ Public Class HiScore
         ' count1 and count2 index the row last added to HighScores and DipSwitches.
         count1 = 0
         count2 = 0
-        Dim xroot As XmlElement = HiScore_XML.DocumentElement
+        ' With no local copy an empty root stands in.
+        Dim xroot As XmlElement = If(HiScore_XML Is Nothing, New XmlDocument().CreateElement("hiscores"), HiScore_XML.DocumentElement)
         Dim xpath As String
         Dim xnode As XmlNode
         ' The announcement sits under the root, not under a game, so it is filled in even when rom
