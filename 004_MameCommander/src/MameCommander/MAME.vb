@@ -86,8 +86,9 @@ Namespace MameCommander
             If Not File.Exists(xmlpath) Then
                 Try
                     Create_XML(xmlpath)
-                    ' Create_XML logs its own failures without throwing, so this load runs on
-                    ' whatever file exists. If none was written, it does nothing.
+                    ' Create_XML logs its own failures without throwing. If it wrote no file,
+                    ' nothing is loaded.
+                    If Not File.Exists(xmlpath) Then Return False
                     Check_And_Load_XML(xmlpath)
                 Catch ex As Exception
                     log.Log_Error("There was an issue loading the MAME.XML!")
