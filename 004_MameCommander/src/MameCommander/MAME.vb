@@ -130,7 +130,7 @@ Namespace MameCommander
         End Sub
 
         ''' <summary>
-        '''     Releases MAME.XML from its content and deletes the file if it exists.
+        '''     Releases MAME.XML from its content and, when asked to, deletes the file if it exists.
         ''' </summary>
         ''' <remarks>
         '''     <example>
@@ -145,10 +145,10 @@ Namespace MameCommander
             ' every search throws until Load_XML runs again.
             m_mamexml = Nothing
 
-            If File.Exists(xmlpath) Then
+            If Delete_XML And File.Exists(xmlpath) Then
                 File.Delete(xmlpath)
             Else
-                ' No XML existed. No need to delete something
+                ' Not asked to delete, or no XML existed. No need to delete something
                 ' that never existed in the first place!
             End If
         End Sub
