@@ -142,5 +142,16 @@ Public Class MameCommanderTests
         Assert.Equal("pacman.6e", m.Get_Rom_List("pacman").Rows(0)("name"))
         ' A support file given under GameEx's data folder, as in GameEx.ini, lies in that folder.
         Assert.Equal(MameCommander.GameEx.Paths.Data_Path & "\catver.ini", MameCommander.GameEx.Paths.Fix_Data_Path("/DATA/catver.ini"))
+        ' A set's history is found by its whole name, not as the end of a name listed before it.
+        File.WriteAllText(Root & "/history.dat", "$info=mspacman," & vbCrLf & "$bio" & vbCrLf & "Ms." & vbCrLf & "$end" & vbCrLf & "$info=pacman,puckman," & vbCrLf & "$bio" & vbCrLf & "Pac" & vbCrLf & "$end" & vbCrLf)
+        Assert.Equal("Pac" & Environment.NewLine, m.Parse_History(Root & "/history.dat", "pacman"))
+        ' Released without its delete flag, the listing stays on disk.
+        m.Release_XML(False, Root & "/mame.xml")
+        Assert.True(File.Exists(Root & "/mame.xml"))
+        ' With no listing and a MAME that doesn't start, nothing is loaded.
+        File.Delete(Root & "/mame.xml")
+        Configuration.MAME_Path = Root & "/missing/mame.exe"
+        Assert.False(m.Load_XML(Root & "/mame.xml"))
+        Configuration.MAME_Path = Mame
     End Sub
 End Class

@@ -1476,13 +1476,12 @@ Namespace MameCommander
                 Else
                     ' Look for the specific info= line we want
                     Dim id As String = sr.ReadLine()
-                    ' The set name followed by a comma may appear anywhere on the line, so one
-                    ' $info= line listing several sets serves each of them. The test is a
-                    ' substring match, not a whole-name comparison.
+                    ' One $info= line listing several sets serves each of them. Each set name
+                    ' is matched whole, between the tag or a comma and the comma after it.
                     If id.Contains("$info=") Then
                         ' Check to see if the info= line has the game name
                         ' and a comma after it.
-                        If id.Contains(ROM_Name & ",") Then
+                        If id.Replace("$info=", ",").Contains("," & ROM_Name & ",") Then
                             romfound = True
                         End If
                     End If
