@@ -136,7 +136,7 @@ Public Class inireadernet
         For i = 0 To UBound(INI)
             If i = seekpos Then found = True
             ' Inserts before the next header, or before the final line when the section is last.
-            ' The last iteration always inserts, so every slot of s is filled.
+            ' When the header itself is the final line, the key goes after the loop.
             If Not found1 And found And (i = UBound(INI) Or (Left(INI2(i), 1) = "[" And Right(INI2(i), 1) = "]")) Then
                 found1 = True
                 s(ii) = key & "=" & defVal
@@ -147,6 +147,7 @@ Public Class inireadernet
             End If
             ii += 1
         Next
+        If Not found1 Then s(ii) = key & "=" & defVal
         ReDim INI(UBound(s))
         ReDim INI2(UBound(s))
         For i = 0 To UBound(s)
@@ -163,7 +164,7 @@ Public Class inireadernet
         ' Increment by 1 the seekpos of Sections that are located after the current Key
         For ii = 0 To SectionsSeek.Count - 1
             ' The sentinel moves too, so its seek stays equal to the last line index.
-            If CType(SectionsSeek(ii), Int32) > seekpos Then SectionsSeek(ii) = CType(SectionsSeek(ii), Int32) + 1
+            If CType(SectionsSeek(ii), Int32) > seekpos Or ii = SectionsSeek.Count - 1 Then SectionsSeek(ii) = CType(SectionsSeek(ii), Int32) + 1
         Next
 
         Modified = True

@@ -80,14 +80,16 @@ Public Class ExtThemesTests
         Fresh(Dir & "/demo", Dir & "/data", Dir & "/config", "/demo.7z")
         Directory.CreateDirectory(Dir & "/data")
         Directory.CreateDirectory(Dir & "/config")
-        File.WriteAllText(Dir & "/config/gameex.ini", "[General]" & vbCrLf & "Theme=Default" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "Language=French" & vbCrLf)
-        Pack("/demo.7z", "gamelist.txt", "pacman", "gameex-import.ini", "[General]" & vbCrLf & "Language=English" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "ROMPATH=[APPPATH]\ROMS" & vbCrLf & "Enabled=True" & vbCrLf & "[INTERNAL]" & vbCrLf & "X=1" & vbCrLf)
+        File.WriteAllText(Dir & "/config/gameex.ini", "[General]" & vbCrLf & "Theme=Default" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "Language=French" & vbCrLf & "[EMULATOR_2]")
+        Pack("/demo.7z", "gamelist.txt", "pacman", "gameex-import.ini", "[General]" & vbCrLf & "Language=English" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "ROMPATH=[APPPATH]\ROMS" & vbCrLf & "Enabled=True" & vbCrLf & "[EMULATOR_2]" & vbCrLf & "Name=MAME" & vbCrLf & "[INTERNAL]" & vbCrLf & "X=1" & vbCrLf)
         Run("demo")
         Assert.Equal("pacman", File.ReadAllText(Dir & "/data/gamelist.txt"))
         Dim ini = File.ReadAllText(Dir & "/config/gameex.ini")
         Assert.Contains("rompath=" & Dir & "\ROMS", ini)
         ' A key goes into its own section only, not into the next one.
         Assert.Contains("[General]" & vbCrLf & "Theme=Default" & vbCrLf & "language=English" & vbCrLf & "[EMULATOR_1]" & vbCrLf & "Language=French", ini)
+        ' A section whose header is the file's last line gets its key too.
+        Assert.Contains("[EMULATOR_2]" & vbCrLf & "name=MAME", ini)
         Assert.DoesNotContain("X=1", ini)
         Assert.False(File.Exists("/demo.7z"))
 
