@@ -169,9 +169,9 @@ Public Class Searcher
         Image_Path = IO.Path.Combine(GameEx.Paths.GameEx_Path, "MEDIA\ALBUMS")
 
         Try
-            ' The lookup uses the unstripped Input_String, so the jukebox title has to match the
-            ' artwork file name, apart from bracketed tags.
-            Dim My_Image_Path As String = Image_Search(Image_Path, Input_String)
+            ' The lookup uses the stripped title, as the artwork file name can't hold the
+            ' characters Strip_GameEx_String drops.
+            Dim My_Image_Path As String = Image_Search(Image_Path, My_Search_String)
 
             If My_Image_Path <> Nothing Then
                 My_Image = Image.FromFile(My_Image_Path)
