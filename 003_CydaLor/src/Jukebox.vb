@@ -64,6 +64,13 @@ Public Class Jukebox
     Private Label_Updating As Boolean = False
 
     ''' <summary>
+    ''' Last.fm lookups run one at a time. Each new track counts LastFM_Lookup up, and a lookup that
+    ''' a newer track has superseded while it waited is dropped.
+    ''' </summary>
+    Private LastFM_Lock As New Object
+    Private LastFM_Lookup As Integer = 0
+
+    ''' <summary>
     ''' True while a fade loop runs. FormClosing waits on it, and Shift+Tab is ignored while it is
     ''' set.
     ''' </summary>
@@ -689,7 +696,13 @@ Public Class Jukebox
             Me.Picture_Snap.Image = Themes.Images.Jukebox_Loading_Image
             Me.Picture_Snap.SizeMode = PictureBoxSizeMode.Zoom
 
-            Dim LastFM_Thread As New Threading.Thread(AddressOf Load_LastFM_Info)
+            LastFM_Lookup += 1
+            Dim Lookup As Integer = LastFM_Lookup
+            Dim LastFM_Thread As New Threading.Thread(Sub()
+                                                          SyncLock LastFM_Lock
+                                                              If Lookup = LastFM_Lookup Then Load_LastFM_Info()
+                                                          End SyncLock
+                                                      End Sub)
 
             LastFM_Thread.Start()
 
