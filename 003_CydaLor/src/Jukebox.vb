@@ -824,7 +824,7 @@ Public Class Jukebox
         Dim img As Image = Nothing
 
         If LastFM.Album.Info.Image_Extra_Large_URL <> Nothing Then
-            img = LastFM.Workers.Download_Image(LastFM.Album.Info.Image_Large_URL)
+            img = LastFM.Workers.Download_Image(LastFM.Album.Info.Image_Extra_Large_URL)
         ElseIf LastFM.Album.Info.Image_Large_URL <> Nothing Then
             img = LastFM.Workers.Download_Image(LastFM.Album.Info.Image_Large_URL)
         ElseIf LastFM.Track.Info.Album_Image_Extra_Large_URL <> Nothing Then

@@ -119,14 +119,18 @@ Public Class GameInfoServiceTests
         Dim j As Jukebox = Application.OpenForms.OfType(Of Jukebox)().Single
         Dim Song = GameExInstall.Control_Of(Of Label)(j, "LabelSong")
         Dim Extra = GameExInstall.Control_Of(Of Label)(j, "LabelExtra")
+        Dim Art = GameExInstall.Control_Of(Of PictureBox)(j, "Picture_Snap")
         For i = 1 To 100
             Application.DoEvents()
-            If Extra.Text.StartsWith("The first single") Then Exit For
+            If Extra.Text.StartsWith("The first single") AndAlso Art.Image IsNot Nothing AndAlso Art.Image.Width = 128 Then Exit For
             Threading.Thread.Sleep(100)
         Next
+        Dim Cover As Integer = If(Art.Image Is Nothing, 0, Art.Image.Width)
         Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\GameEx\LCD")
         j.Close()
         Assert.Equal("One More Time", Song.Text)
         Assert.StartsWith("The first single", Extra.Text)
+        ' The album's extra-large cover is the one shown.
+        Assert.Equal(128, Cover)
     End Sub
 End Class
